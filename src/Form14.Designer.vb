@@ -1,0 +1,50 @@
+Partial Class Form14
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BorderSelectedColorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GraphToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PointsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MeshToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SurfaceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrianglesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HeatToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LayeredToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SurfaceToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GridToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrackBar4 As System.Windows.Forms.TrackBar
+    Friend WithEvents TrackBar3 As System.Windows.Forms.TrackBar
+    Friend WithEvents TrackBar2 As System.Windows.Forms.TrackBar
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents ColorVariantValuesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NoEffectsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SingleYToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SingleXToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DefaultGraphInputToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PointsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LineToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DefaultGraphConvertToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PointsToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LineToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MeshToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SurfaceToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrianglesToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HeatSolidToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HeatGridToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SingleXToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SingleYToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LayeredToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BackgroundWorker3 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents GraphingOptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WindowStateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SingleWindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FloatingWindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OriginsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AutoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
