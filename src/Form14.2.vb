@@ -302,4 +302,6 @@ Partial Public Class Form14
     End Sub
 
 
+    Sub MakingNumbers(ByVal ch As String, ByVal x As Double, ByVal y As Double, ByVal z As Double, ByVal size As Double)
+    End Sub
 End Class

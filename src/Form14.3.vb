@@ -3565,7 +3565,7 @@ Partial Public Class Form14
                 "L_ = Lowest _ Value" & vbNewLine &
                 "A_ = Average of _ [(H_ - L_) / ###]" & vbNewLine & vbNewLine
 
-            lblforother = lblforother & "Calculated Volume with base of X: " & Math.Round(((hx - lx)), Form1.ComboBox7.Text) & " and Y: " & Math.Round(((hy - ly)), Form1.ComboBox7.Text) & "." & vbNewLine & vbNewLine &
+            lblforother = lblforother & "Calculated Volume with base of X: " & Math.Round(((hx - lx)), CInt(Form1.ComboBox7.Text)) & " and Y: " & Math.Round(((hy - ly)), CInt(Form1.ComboBox7.Text)) & "." & vbNewLine & vbNewLine &
                 "Bottom to Top volume of (exponential): " & lblforOtherstr & vbNewLine &
                 "Top to Bottom volume of (exponential): " & lblforOtheravT2B & vbNewLine & vbNewLine &
                 "Bottom to Top volume of (decimal): " & CDec(lblforOtherstr) & vbNewLine &

@@ -10,13 +10,6 @@ Imports OpenTK.Graphics.OpenGL
 Partial Public Class Form14
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents GlControl1 As OpenTK.GLControl
-    Friend WithEvents NumericUpDown9 As System.Windows.Forms.NumericUpDown
-    Friend WithEvents ColorVariantToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ColorVariantValuesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-
-    Private NullVal As Double
-    Private ds As String
 #Region "ColorsVariables"
     ''' <summary>
     ''' Color1_0 to Color11_0 paint the eleven even height bands, highest band first; color12_0 to
@@ -63,16 +56,7 @@ Partial Public Class Form14
     ''' The coordinates are kept as text, so each Double is formatted under the current culture at
     ''' the moment it is added.
     ''' </summary>
-    Dim lstx, lsty, lstz As Generic.List(Of String)
-    Public SurfY, SurfX As Generic.List(Of String)
-
-    Public cx_0, cy_0, cz_0 As Double
-    Public hx, lx, hy, ly, hz, lz As Double
-    Dim hx2, lx2, hy2, ly2, hz2, lz2 As Double
-    Dim tc As Long
-    Public DistRef As Double
-    Public CZr As Double
-  Public AutoZoomScale As Boolean
+    Dim lstx, lsty, lstz As New Generic.List(Of String)
     ''' <summary>
     ''' The sentinels are far outside any expected coordinate, so the first real value replaces each
     ''' one. The no-data check after loading compares against these exact numbers, so both places

@@ -72,11 +72,11 @@ Partial Public Class Form14
             findviewdepthdo = findviewdepthdo + 1
             If findviewdepthdo > 2 Then Exit While
         End While
-        GL.MatrixMode(OpenTK.Graphics.MatrixMode.Projection)
+        GL.MatrixMode(MatrixMode.Projection)
         GL.LoadIdentity()
         GL.LoadMatrix(matProj)
 
-        GL.MatrixMode(OpenTK.Graphics.MatrixMode.Modelview)
+        GL.MatrixMode(MatrixMode.Modelview)
         GL.LoadIdentity()
         GL.LoadMatrix(matView)
         GL.Viewport(0, 0, GlControl1.Width, GlControl1.Height)
@@ -105,14 +105,14 @@ Partial Public Class Form14
 
             If GraphType = "Points" Then
                 GL.PointSize(CType(ComboBox2.Text, Single))
-                GL.Begin(OpenTK.Graphics.BeginMode.Points)
+                GL.Begin(BeginMode.Points)
             ElseIf GraphType = "Mesh" Or GraphType = "Lines" Or GraphType = "Grid Heat" Or graphtype2 = "Grid Heat" Or graphtype2 = "Mesh" Then
                 GL.LineWidth(CType(ComboBox2.Text, Single))
-                GL.Begin(OpenTK.Graphics.BeginMode.LineStrip)
+                GL.Begin(BeginMode.LineStrip)
             ElseIf GraphType = "Surface" Or GraphType = "Heat" Or graphtype2 = "Heat" Or graphtype2 = "Surface" Then
-                GL.Begin(OpenTK.Graphics.BeginMode.Triangles)
+                GL.Begin(BeginMode.Triangles)
             Else
-                GL.Begin(OpenTK.Graphics.BeginMode.Lines)
+                GL.Begin(BeginMode.Lines)
             End If
 
 
@@ -326,7 +326,7 @@ nextloop3:
         ' CopyFromScreen reads the desktop, not the GL buffer.
         GlControl1.SwapBuffers()
 
-        GL.EnableClientState(OpenTK.Graphics.EnableCap.VertexArray)
+        GL.EnableClientState(ArrayCap.VertexArray)
         GL.LoadIdentity()
 
         GL.Flush()

@@ -129,42 +129,6 @@ Partial Public Class Form14
     ''' </summary>
     Dim FirstIndexPoint As Long
     Dim SecondIndexPoint As Long
-    ''' <summary>
-    ''' Until assigned, each Color field holds Color.Empty, which has an alpha of 0. A colour read
-    ''' before setup therefore draws as fully transparent black, not as a default colour.
-    ''' </summary>
-    Public Color1_0 As Color
-    Public color2_0 As Color
-    Public color3_0 As Color
-    Public color4_0 As Color
-    Public color5_0 As Color
-    Public color6_0 As Color
-    Public color7_0 As Color
-    Public color8_0 As Color
-    Public color9_0 As Color
-    Public Color10_0 As Color
-    Public Color11_0 As Color
-
-    Public color12_0 As Color
-    Public color13_0 As Color
-    Public color14_0 As Color
-    Public color15_0 As Color
-    Public color16_0 As Color
-    Public color17_0 As Color
-    Public Color18_0 As Color
-    Public color19_0 As Color
-    Public color20_0 As Color
-    Public color21_0 As Color
-    Public CustVal1 As Double
-    Public CustVal2 As Double
-    Public CustVal3 As Double
-    Public CustVal4 As Double
-    Public CustVal5 As Double
-    Public CustVal6 As Double
-    Public CustVal7 As Double
-    Public CustVal8 As Double
-    Public CustVal9 As Double
-    Public CustVal10 As Double
     Dim customRange1 As Double
     Dim customRange2 As Double
     Dim customRange3 As Double
@@ -190,9 +154,6 @@ Partial Public Class Form14
     ''' These lists are Nothing until created with New, so any Add, Count or indexing before that
     ''' throws NullReferenceException.
     ''' </summary>
-    Dim lstx As List(Of String)
-    Dim lsty As List(Of String)
-    Dim lstz As List(Of String)
     Dim lstx3 As List(Of String)
     Dim lsty3 As List(Of String)
     Dim lstz3 As List(Of String)

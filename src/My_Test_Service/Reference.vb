@@ -80,4 +80,44 @@ Namespace My_Test_Service
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.4084.0")>  _
     Public Delegate Sub Say_HelloCompletedEventHandler(ByVal sender As Object, ByVal e As Say_HelloCompletedEventArgs)
     
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.4084.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Partial Public Class Say_HelloCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        '''<remarks/>
+        Public ReadOnly Property Result() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),String)
+            End Get
+        End Property
+    End Class
+    
+    Namespace dataHandler
+        '''<remarks/>
+        Public Class GeneralPackage
+        End Class
+        
+        '''<remarks/>
+        Public Class LabelValuePackage
+        End Class
+        
+        '''<remarks/>
+        Public Class SLDPackage
+        End Class
+        
+        '''<remarks/>
+        Public Class ValueTypePackage
+        End Class
+    End Namespace
 End Namespace

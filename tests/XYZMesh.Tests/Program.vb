@@ -1,0 +1,25 @@
+''' <summary>
+''' Starts the program's main window the way Sub Main does, on the test's own thread, so that the
+''' default instances the program's code reads (Form1, Form14, ...) are the ones the test drives.
+''' </summary>
+Module Program
+    Public Function MainWindow() As XYZMesh.Form1
+        Dim f = XYZMesh.My.MyProject.Forms.Form1
+        If Not f.Visible Then f.Show()
+        Pump()
+        Return f
+    End Function
+
+    Public Function Graph() As XYZMesh.Form14
+        Return XYZMesh.My.MyProject.Forms.Form14
+    End Function
+
+    ''' <summary>Lets the window handle what is queued (paint, timers, worker completions).</summary>
+    Public Sub Pump(Optional ByVal ms As Integer = 200)
+        Dim t = Date.Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While Date.Now < t
+    End Sub
+End Module
