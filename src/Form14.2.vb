@@ -4,7 +4,7 @@ Partial Public Class Form14
     Inherits System.Windows.Forms.Form
 
     <Obsolete>
-    Private Sub Form14_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form14_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         uncheckGraphTypes(7)
         loaded = True
         GL.ClearColor(Color.Black)

@@ -3249,8 +3249,8 @@ Partial Public Class Form14
             GL.Vertex3(6 * docloseupstuff, 10 * docloseupstuff, 6 * docloseupstuff)
             GL.Color4(Color.Gray)
             GL.Vertex3(6 * docloseupstuff, 10 * docloseupstuff, -6 * docloseupstuff)
+            GL.End()
         End If
-        GL.End()
 
         GlControl1.SwapBuffers()
         GL.LoadIdentity()

@@ -109,7 +109,7 @@ Partial Public Class Form14
     Public AuotsAdddss As Boolean
     Dim DistanceString As String
     Dim NullVal As Double
-    Dim ds As String
+    Dim ds As String = "."
     Dim PickingPoints As Boolean
     Dim pickingsecond As Boolean
     ''' <summary>
@@ -145,7 +145,7 @@ Partial Public Class Form14
     ''' A DataTable supports concurrent reads only. If a background worker writes to dtmm or dtm
     ''' while the UI thread reads it, that access needs a lock.
     ''' </summary>
-    Public dtmm As System.Data.DataTable
+    Public dtmm As New System.Data.DataTable
     Dim loaded As Boolean
 
     Dim x As Integer
@@ -171,16 +171,16 @@ Partial Public Class Form14
     ''' conversion before arithmetic, and that conversion throws InvalidCastException on text that
     ''' is not a number.
     ''' </summary>
-    Public lstx2 As List(Of Double)
-    Public lsty2 As List(Of Double)
-    Public lstz2 As List(Of String)
-    Public SurfY As List(Of String)
-    Public SurfX As List(Of String)
+    Public lstx2 As New List(Of Double)
+    Public lsty2 As New List(Of Double)
+    Public lstz2 As New List(Of String)
+    Public SurfY As New List(Of String)
+    Public SurfX As New List(Of String)
     Public SurfZ As List(Of String)
-    Dim lstxCUR As List(Of Double)
-    Dim lstyCUR As List(Of Double)
-    Dim lstzCUR As List(Of String)
-    Dim dtbb As DataTable
+    Dim lstxCUR As New List(Of Double)
+    Dim lstyCUR As New List(Of Double)
+    Dim lstzCUR As New List(Of String)
+    Dim dtbb As New DataTable
     Public cx_0 As Double
     Public cy_0 As Double
     Public cz_0 As Double
@@ -199,7 +199,7 @@ Partial Public Class Form14
     Dim vet As Double
     Dim hor As Double
     Dim lat As Double
-    Dim dtm As System.Data.DataTable
+    Dim dtm As New System.Data.DataTable
     ''' <summary>
     ''' Point is a structure, so these fields start at (0, 0), and assigning one to another copies
     ''' the value instead of sharing it.
@@ -224,7 +224,7 @@ Partial Public Class Form14
     Dim WayToFreakinBig As Boolean
     Dim WayToFreakinSmall As Boolean
     Dim Img1 As Image
-    Public DistRef As Double
+    Public DistRef As Double = 10
     Public GraphType As String
     Dim lhvx As Integer
     Dim lhvy As Integer
