@@ -708,7 +708,7 @@ Partial Public Class Form14
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub CheckBox5_CheckedChanged_1(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox5_CheckedChanged_1(sender As System.Object, e As System.EventArgs) Handles CheckBox2.CheckedChanged
         GlControl1.Invalidate()
     End Sub
 

@@ -302,6 +302,41 @@ Partial Public Class Form14
     End Sub
 
 
+    ''' <summary>
+    ''' Puts into dtbb (X, Y) the points of one character of a border box number, in the order of
+    ''' a single line strip. A character is drawn in a cell 1 wide and 2 high, in the style of a
+    ''' seven-segment display, scaled to 0.8 of size and placed from (x, y) with a small gap, so
+    ''' that characters size apart do not touch. Characters other than digits, "-", ".", ",", "E"
+    ''' and "+" leave dtbb empty.
+    ''' </summary>
     Sub MakingNumbers(ByVal ch As String, ByVal x As Double, ByVal y As Double, ByVal z As Double, ByVal size As Double)
+        dtbb.Clear()
+        dtbb.Columns.Clear()
+        dtbb.Columns.Add("X", GetType(Double))
+        dtbb.Columns.Add("Y", GetType(Double))
+        Dim pts As String
+        Select Case ch
+            Case "0" : pts = "0 0,1 0,1 2,0 2,0 0"
+            Case "1" : pts = "0.5 0,0.5 2"
+            Case "2" : pts = "0 2,1 2,1 1,0 1,0 0,1 0"
+            Case "3" : pts = "0 2,1 2,1 1,0 1,1 1,1 0,0 0"
+            Case "4" : pts = "0 2,0 1,1 1,1 2,1 0"
+            Case "5" : pts = "1 2,0 2,0 1,1 1,1 0,0 0"
+            Case "6" : pts = "1 2,0 2,0 0,1 0,1 1,0 1"
+            Case "7" : pts = "0 2,1 2,1 0"
+            Case "8" : pts = "0 1,0 2,1 2,1 0,0 0,0 1,1 1"
+            Case "9" : pts = "1 1,0 1,0 2,1 2,1 0,0 0"
+            Case "-" : pts = "0.2 1,0.8 1"
+            Case "." : pts = "0.4 0,0.6 0,0.6 0.2,0.4 0.2,0.4 0"
+            Case "," : pts = "0.6 0.3,0.6 0,0.4 -0.4"
+            Case "E" : pts = "1 2,0 2,0 1,0.8 1,0 1,0 0,1 0"
+            Case "+" : pts = "0.1 1,0.9 1,0.5 1,0.5 1.4,0.5 0.6"
+            Case Else : Exit Sub
+        End Select
+        ' Val reads "0.5" the same in every culture.
+        For Each p As String In pts.Split(","c)
+            Dim uv() As String = p.Split(" "c)
+            dtbb.Rows.Add(x + (0.1 + 0.8 * Val(uv(0))) * size, y + 0.8 * Val(uv(1)) * size)
+        Next
     End Sub
 End Class

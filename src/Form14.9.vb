@@ -444,11 +444,13 @@ nextloop3:
 
         Else
 
-            If e.Button = Windows.Forms.MouseButtons.Right Then
+            ' Mono reports the second button of a two-button press as both buttons ("Left,
+            ' Right"), so each button is read as a flag.
+            If e.Button.HasFlag(Windows.Forms.MouseButtons.Right) Then
                 orgmouse = New Point(e.X, e.Y)
                 mousedownR = True
             End If
-            If e.Button = Windows.Forms.MouseButtons.Left Then
+            If e.Button.HasFlag(Windows.Forms.MouseButtons.Left) Then
                 orgmouse = New Point(e.X, e.Y)
                 mousedownL = True
             End If

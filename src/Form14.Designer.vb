@@ -222,8 +222,8 @@ Partial Class Form14
         'NumericUpDown1
         '
         Me.NumericUpDown1.Location = New System.Drawing.Point(85, 6)
-        Me.NumericUpDown1.Maximum = New Decimal(New Integer() {360, 0, 0, 0})
-        Me.NumericUpDown1.Minimum = New Decimal(New Integer() {1, 0, 0, -2147483648})
+        Me.NumericUpDown1.Maximum = New Decimal(New Integer() {720, 0, 0, 0})
+        Me.NumericUpDown1.Minimum = New Decimal(New Integer() {360, 0, 0, -2147483648})
         Me.NumericUpDown1.Name = "NumericUpDown1"
         Me.NumericUpDown1.Size = New System.Drawing.Size(60, 20)
         Me.NumericUpDown1.TabIndex = 1
@@ -240,8 +240,8 @@ Partial Class Form14
         'NumericUpDown2
         '
         Me.NumericUpDown2.Location = New System.Drawing.Point(85, 32)
-        Me.NumericUpDown2.Maximum = New Decimal(New Integer() {360, 0, 0, 0})
-        Me.NumericUpDown2.Minimum = New Decimal(New Integer() {1, 0, 0, -2147483648})
+        Me.NumericUpDown2.Maximum = New Decimal(New Integer() {720, 0, 0, 0})
+        Me.NumericUpDown2.Minimum = New Decimal(New Integer() {360, 0, 0, -2147483648})
         Me.NumericUpDown2.Name = "NumericUpDown2"
         Me.NumericUpDown2.Size = New System.Drawing.Size(60, 20)
         Me.NumericUpDown2.TabIndex = 3
@@ -258,8 +258,8 @@ Partial Class Form14
         'NumericUpDown8
         '
         Me.NumericUpDown8.Location = New System.Drawing.Point(85, 58)
-        Me.NumericUpDown8.Maximum = New Decimal(New Integer() {360, 0, 0, 0})
-        Me.NumericUpDown8.Minimum = New Decimal(New Integer() {1, 0, 0, -2147483648})
+        Me.NumericUpDown8.Maximum = New Decimal(New Integer() {720, 0, 0, 0})
+        Me.NumericUpDown8.Minimum = New Decimal(New Integer() {360, 0, 0, -2147483648})
         Me.NumericUpDown8.Name = "NumericUpDown8"
         Me.NumericUpDown8.Size = New System.Drawing.Size(60, 20)
         Me.NumericUpDown8.TabIndex = 5
