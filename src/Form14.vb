@@ -150,22 +150,18 @@ Partial Public Class Form14
 
     Dim x As Integer
     Dim y As Integer
-    ''' <summary>
-    ''' These lists are Nothing until created with New, so any Add, Count or indexing before that
-    ''' throws NullReferenceException.
-    ''' </summary>
-    Dim lstx3 As List(Of String)
-    Dim lsty3 As List(Of String)
-    Dim lstz3 As List(Of String)
-    Dim lstx4 As List(Of String)
-    Dim lsty4 As List(Of String)
-    Dim lstz4 As List(Of String)
-    Dim lstx5 As List(Of String)
-    Dim lsty5 As List(Of String)
-    Dim lstz5 As List(Of String)
-    Dim lstxT As List(Of String)
-    Dim lstyT As List(Of String)
-    Dim lstzT As List(Of String)
+    Dim lstx3 As New List(Of String)
+    Dim lsty3 As New List(Of String)
+    Dim lstz3 As New List(Of String)
+    Dim lstx4 As New List(Of String)
+    Dim lsty4 As New List(Of String)
+    Dim lstz4 As New List(Of String)
+    Dim lstx5 As New List(Of String)
+    Dim lsty5 As New List(Of String)
+    Dim lstz5 As New List(Of String)
+    Dim lstxT As New List(Of String)
+    Dim lstyT As New List(Of String)
+    Dim lstzT As New List(Of String)
     ''' <summary>
     ''' lstz2 holds String while lstx2 and lsty2 hold Double. Z values therefore need a numeric
     ''' conversion before arithmetic, and that conversion throws InvalidCastException on text that
