@@ -3565,11 +3565,16 @@ Partial Public Class Form14
                 "L_ = Lowest _ Value" & vbNewLine &
                 "A_ = Average of _ [(H_ - L_) / ###]" & vbNewLine & vbNewLine
 
+            ' A volume text that is no decimal number (the trial text, NaN) is shown as it is.
+            Dim lblforOtherdec As String = lblforOtherstr
+            Dim lblforOtherT2Bdec As String = lblforOtheravT2B
+            Try : lblforOtherdec = CDec(lblforOtherstr) : Catch ex As Exception : End Try
+            Try : lblforOtherT2Bdec = CDec(lblforOtheravT2B) : Catch ex As Exception : End Try
             lblforother = lblforother & "Calculated Volume with base of X: " & Math.Round(((hx - lx)), CInt(Form1.ComboBox7.Text)) & " and Y: " & Math.Round(((hy - ly)), CInt(Form1.ComboBox7.Text)) & "." & vbNewLine & vbNewLine &
                 "Bottom to Top volume of (exponential): " & lblforOtherstr & vbNewLine &
                 "Top to Bottom volume of (exponential): " & lblforOtheravT2B & vbNewLine & vbNewLine &
-                "Bottom to Top volume of (decimal): " & CDec(lblforOtherstr) & vbNewLine &
-                "Top to Bottom volume of (decimal): " & CDec(lblforOtheravT2B) & vbNewLine & vbNewLine
+                "Bottom to Top volume of (decimal): " & lblforOtherdec & vbNewLine &
+                "Top to Bottom volume of (decimal): " & lblforOtherT2Bdec & vbNewLine & vbNewLine
             lblforother = lblforother & vbNewLine & "--------------------------------------------" & vbNewLine
             lblforother = lblforother & DistanceString
             FirstChange = ""
