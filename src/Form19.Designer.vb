@@ -171,9 +171,9 @@ Partial Class Form19
         Me.Label2.AutoSize = True
         Me.Label2.Location = New System.Drawing.Point(160, 9)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(246, 13)
+        Me.Label2.Size = New System.Drawing.Size(178, 13)
         Me.Label2.TabIndex = 12
-        Me.Label2.Text = "Color Variant Values: limit and color (highest first)"
+        Me.Label2.Text = "Color Variant Values: limit, color"
         '
         'TextBox1
         '

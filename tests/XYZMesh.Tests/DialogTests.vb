@@ -1,0 +1,109 @@
+''' <summary>
+''' Form19 (custom colours), Form20 (compare two MESH grids), Form21/Form9 (information window) and
+''' the distance calculator.
+''' </summary>
+Public Class DialogTests
+    ''' <summary>Heights 1 to 4 on X 1-2 and Y 10-20, the way a spreadsheet copies a MESH.</summary>
+    Private Const Mesh As String = vbTab & "10" & vbTab & "20" & vbCrLf & "1" & vbTab & "1" & vbTab & "2" & vbCrLf & "2" & vbTab & "3" & vbTab & "4" & vbCrLf
+
+    ''' <summary>The four points of Mesh in Form1's XYZ input, graphed by Form14.</summary>
+    Private Function GraphedPoints() As XYZMesh.Form1
+        Dim f = MainWindow()
+        f.ExportMESH = False
+        f.dt.Clear()
+        ' The last row is empty: Mono's bound grid hides the last row it is given behind its new row.
+        For Each p In {"1 10 1", "1 20 2", "2 10 3", "2 20 4", ""} : f.dt.Rows.Add(p.Split(" "c)) : Next
+        Graph().LoadInFromDGVForm1(f.DataGridView1)
+        Pump()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CustomColorsColourTheMeshCellsByTheLimits()
+        Dim f = MainWindow()
+        Dim g = Graph()
+        f.dtCOPY = New DataTable
+        For c = 0 To 2 : f.dtCOPY.Columns.Add() : Next
+        For Each line In Mesh.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries) : f.dtCOPY.Rows.Add(line.Split(vbTab)) : Next
+        f.DataGridView2.DataSource = f.dtCOPY
+        f.ExportMESH = True
+        g.LoadMeshIntoFromOpen()
+        g.ColorVariantValuesToolStripMenuItem.PerformClick()
+        g.CustomColorsToolStripMenuItem.PerformClick()
+        Dim d = XYZMesh.My.MyProject.Forms.Form19
+        Assert.Equal("Red", d.ComboBox12.Text)
+        d.TextBox1.Text = "4" : d.ComboBox12.Text = "Gold"
+        d.TextBox2.Text = "2" : d.ComboBox13.Text = "Lime"
+        d.TextBox3.Text = "1" : d.ComboBox14.Text = "Navy"
+        d.Button1.PerformClick()
+        Assert.Equal(Color.Gold, f.DataGridView2.Rows(2).Cells(2).Style.BackColor)
+        Assert.Equal(Color.Lime, f.DataGridView2.Rows(2).Cells(1).Style.BackColor)
+        Assert.Equal(Color.Navy, f.DataGridView2.Rows(1).Cells(1).Style.BackColor)
+        ' A limit that is no number leaves it and the ones below it as they were.
+        d.TextBox1.Text = "3" : d.TextBox2.Text = "x" : d.TextBox3.Text = "0"
+        d.Button1.PerformClick()
+        Assert.Equal({3.0, 2.0, 1.0}, {g.CustVal1, g.CustVal2, g.CustVal3})
+        Assert.Equal(Color.Gold, f.DataGridView2.Rows(2).Cells(1).Style.BackColor)
+        d.Close()
+        f.ExportMESH = False
+    End Sub
+
+    <Fact>
+    Public Sub CompareGraphsBothPastedGridsUntilClosed()
+        Dim f = MainWindow()
+        Dim g = Graph()
+        Dim cmp = XYZMesh.My.MyProject.Forms.Form20
+        cmp.Show()
+        Clipboard.SetText(Mesh)
+        cmp.Button1.PerformClick()
+        Clipboard.SetText(Mesh.Replace(vbTab & "1" & vbTab & "2", vbTab & "11" & vbTab & "12"))
+        cmp.Button2.PerformClick()
+        Assert.Equal(4, cmp.DataGridView1.Rows.Count)
+        cmp.Button3.PerformClick()
+        Pump()
+        Dim compared = f.CompareWindow, lowHigh = {g.lz, g.hz}
+        cmp.Close()
+        Pump()
+        Assert.False(f.CompareWindow)
+        Assert.True(compared)
+        Assert.Equal({1.0, 12.0}, lowHigh)
+    End Sub
+
+    <Fact>
+    Public Sub InformationShowsTheStatisticsAndTheTrialTexts()
+        GraphedPoints()
+        Graph().Button2.PerformClick()
+        Pump()
+        Dim info = XYZMesh.My.MyProject.Forms.Form21
+        Assert.Contains("Highest Z: 4", info.TextBox1.Text)
+        Assert.Contains("Bottom to Top volume of (decimal): PLEASE PURCHASE TO UNLOCK", info.TextBox1.Text)
+        info.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DistanceCalculatorAddsTheDistanceOfTwoPickedPoints()
+        GraphedPoints()
+        Dim g = Graph()
+        g.ComboBox2.Text = "15"
+        Pump()
+        ' Finds the drawn (white) points on screen, then picks the first and the last of them.
+        Dim gl = g.GlControl1
+        Dim r = Rectangle.Intersect(gl.RectangleToScreen(gl.ClientRectangle), Screen.PrimaryScreen.Bounds)
+        Dim shot As New Bitmap(r.Width, r.Height)
+        Graphics.FromImage(shot).CopyFromScreen(r.Location, Point.Empty, shot.Size)
+        Dim hits = (From x In Enumerable.Range(0, r.Width \ 4) From y In Enumerable.Range(0, r.Height \ 4)
+                    Where shot.GetPixel(x * 4, y * 4).ToArgb = Color.White.ToArgb Select New Point(x * 4, y * 4)).ToList
+        g.Button1.PerformClick()
+        For Each p In {hits.First, hits.Last}
+            Cursor.Position = gl.PointToScreen(p)
+            For Each m In {"OnMouseDown", "OnMouseUp"}
+                GetType(Control).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(gl, {New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)})
+            Next
+            Pump()
+        Next
+        Dim info = XYZMesh.My.MyProject.Forms.Form21
+        Assert.True(info.Visible)
+        Assert.Contains("Direct Distance: ", info.TextBox1.Text)
+        info.Close()
+    End Sub
+End Class
