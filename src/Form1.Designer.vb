@@ -24,12 +24,18 @@ Partial Class Form1
     Private Sub InitializeComponent()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.GraphToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GraphInputToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ConvertToMESHToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GraphMESHToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PasteMESHToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ConvertInputTo3DLineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PrintChartImageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveChartImageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ResetGraphToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.WindowToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FloatingWindowToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CompareToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
         Me.DataGridView2 = New System.Windows.Forms.DataGridView()
         Me.Label19 = New System.Windows.Forms.Label()
@@ -69,7 +75,7 @@ Partial Class Form1
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GraphToolStripMenuItem, Me.WindowToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GraphToolStripMenuItem, Me.WindowToolStripMenuItem, Me.CompareToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(1200, 24)
@@ -77,9 +83,29 @@ Partial Class Form1
         '
         'GraphToolStripMenuItem
         '
-        Me.GraphToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ConvertInputTo3DLineToolStripMenuItem, Me.PrintChartImageToolStripMenuItem, Me.SaveChartImageToolStripMenuItem, Me.ResetGraphToolStripMenuItem1})
+        Me.GraphToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GraphInputToolStripMenuItem, Me.ConvertToMESHToolStripMenuItem, Me.GraphMESHToolStripMenuItem, Me.PasteMESHToolStripMenuItem, Me.ConvertInputTo3DLineToolStripMenuItem, Me.PrintChartImageToolStripMenuItem, Me.SaveChartImageToolStripMenuItem, Me.ResetGraphToolStripMenuItem1})
         Me.GraphToolStripMenuItem.Name = "GraphToolStripMenuItem"
         Me.GraphToolStripMenuItem.Text = "Graph"
+        '
+        'GraphInputToolStripMenuItem
+        '
+        Me.GraphInputToolStripMenuItem.Name = "GraphInputToolStripMenuItem"
+        Me.GraphInputToolStripMenuItem.Text = "Graph XYZ Input"
+        '
+        'ConvertToMESHToolStripMenuItem
+        '
+        Me.ConvertToMESHToolStripMenuItem.Name = "ConvertToMESHToolStripMenuItem"
+        Me.ConvertToMESHToolStripMenuItem.Text = "Convert to MESH"
+        '
+        'GraphMESHToolStripMenuItem
+        '
+        Me.GraphMESHToolStripMenuItem.Name = "GraphMESHToolStripMenuItem"
+        Me.GraphMESHToolStripMenuItem.Text = "Graph MESH"
+        '
+        'PasteMESHToolStripMenuItem
+        '
+        Me.PasteMESHToolStripMenuItem.Name = "PasteMESHToolStripMenuItem"
+        Me.PasteMESHToolStripMenuItem.Text = "Paste MESH Input"
         '
         'ConvertInputTo3DLineToolStripMenuItem
         '
@@ -111,6 +137,16 @@ Partial Class Form1
         '
         Me.FloatingWindowToolStripMenuItem.Name = "FloatingWindowToolStripMenuItem"
         Me.FloatingWindowToolStripMenuItem.Text = "Floating Graph Window"
+        '
+        'CompareToolStripMenuItem
+        '
+        Me.CompareToolStripMenuItem.Name = "CompareToolStripMenuItem"
+        Me.CompareToolStripMenuItem.Text = "Compare MESH"
+        '
+        'HelpToolStripMenuItem
+        '
+        Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
+        Me.HelpToolStripMenuItem.Text = "Help"
         '
         'SplitContainer1
         '
@@ -334,6 +370,12 @@ Partial Class Form1
     Friend WithEvents ResetGraphToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FloatingWindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GraphInputToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertToMESHToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GraphMESHToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteMESHToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CompareToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
     Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
     Friend WithEvents Label19 As System.Windows.Forms.Label

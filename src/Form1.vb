@@ -27,16 +27,13 @@ Public Class Form1
     Public ColorPreference As Integer
     Public meshLstL As List(Of String)
 
+
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dt.Columns.Add("X")
         dt.Columns.Add("Y")
         dt.Columns.Add("Z")
         DataGridView1.DataSource = dt
-        Form14.TopLevel = False
-        Form14.FormBorderStyle = FormBorderStyle.None
-        Form14.Dock = DockStyle.Fill
-        SplitContainer1.Panel2.Controls.Add(Form14)
-        Form14.Show()
+        Chart_Window_Style(True)
         Form14.DefaultColors()
         Form7.Show()
         Label19Update()
@@ -52,14 +49,103 @@ Public Class Form1
     End Sub
 
     Public Sub UpdateTheCells()
+        Form14.LoadInFromDGVForm1(DataGridView1)
     End Sub
 
     Public Sub Updateline()
+        Form14.GlControl1.Invalidate()
     End Sub
 
+    ''' <summary>
+    ''' True docks Form14 in SplitContainer1.Panel2, False makes it a window of its own.
+    ''' </summary>
     Public Sub Chart_Window_Style(ByVal [single] As Boolean)
+        FloatingWindowToolStripMenuItem.Checked = Not [single]
+        Form14.SingleWindowToolStripMenuItem.Checked = [single]
+        Form14.FloatingWindowToolStripMenuItem.Checked = Not [single]
+        If [single] Then
+            Form14.TopLevel = False
+            Form14.FormBorderStyle = FormBorderStyle.None
+            Form14.Dock = DockStyle.Fill
+            SplitContainer1.Panel2.Controls.Add(Form14)
+        Else
+            SplitContainer1.Panel2.Controls.Remove(Form14)
+            Form14.TopLevel = True
+            Form14.FormBorderStyle = FormBorderStyle.Sizable
+            Form14.Dock = DockStyle.None
+        End If
+        Form14.Show()
     End Sub
 
+    ''' <summary>
+    ''' The drawing turns around Form14's cx_0, cy_0, cz_0: 1 the centre of the data, 2 the point
+    ''' 0,0,0, 3 the custom origin entered in Form6.
+    ''' </summary>
     Public Sub Check_Origin_Options(ByVal n As Integer)
+        Form14.AutoToolStripMenuItem.Checked = (n = 1)
+        Form14.X0x0ToolStripMenuItem.Checked = (n = 2)
+        Form14.CustomToolStripMenuItem.Checked = (n = 3)
+        If n = 1 Then
+            Form14.cx_0 = Form14.CenterPoint(Form14.hx, Form14.lx)
+            Form14.cy_0 = Form14.CenterPoint(Form14.hy, Form14.ly)
+            Form14.cz_0 = Form14.CenterPoint(Form14.hz, Form14.lz)
+        ElseIf n = 2 Then
+            Form14.cx_0 = 0
+            Form14.cy_0 = 0
+            Form14.cz_0 = 0
+        ElseIf n = 3 Then
+            Form14.cx_0 = Custom_Origin_X_Value
+            Form14.cy_0 = Custom_Origin_Y_Value
+            Form14.cz_0 = Custom_Origin_Z_Value
+        End If
+        Form14.GlControl1.Invalidate()
+    End Sub
+
+    Private Sub GraphInputToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GraphInputToolStripMenuItem.Click
+        ExportMESH = False
+        If Form14.DefaultInputChart = 1 Then Form14.LineToolStripMenuItem.PerformClick() Else Form14.PointsToolStripMenuItem.PerformClick()
+        Form14.LoadInFromDGVForm1(DataGridView1)
+        Label19Update()
+    End Sub
+
+    Private Sub ConvertToMESHToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConvertToMESHToolStripMenuItem.Click
+        ExportMESH = True
+        Form14.ConvertToMeshWithGPU()
+    End Sub
+
+    Private Sub GraphMESHToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GraphMESHToolStripMenuItem.Click
+        ExportMESH = True
+        Form14.LoadMeshIntoFromOpen()
+        Label19Update()
+    End Sub
+
+    ''' <summary>
+    ''' Puts a tab-separated grid from the clipboard on tab 1 (DataGridView3) and draws it.
+    ''' </summary>
+    Private Sub PasteMESHToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PasteMESHToolStripMenuItem.Click
+        Dim lines = Clipboard.GetText().TrimEnd(vbCr, vbLf).Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
+        DataGridView3.Rows.Clear()
+        DataGridView3.ColumnCount = lines(0).Split(vbTab).Length
+        For Each line In lines
+            DataGridView3.Rows.Add(line.Split(vbTab))
+        Next
+        TabControl2.SelectedIndex = 1
+        ExportMESH = False
+        PastedMESH = True
+        ImportMeshNoCurve = True
+        Form14.GlImportMesh(DataGridView3)
+        Label19Update()
+    End Sub
+
+    Private Sub FloatingWindowToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FloatingWindowToolStripMenuItem.Click
+        Chart_Window_Style(FloatingWindowToolStripMenuItem.Checked)
+    End Sub
+
+    Private Sub CompareToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CompareToolStripMenuItem.Click
+        Form20.Show()
+    End Sub
+
+    Private Sub HelpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HelpToolStripMenuItem.Click
+        Form17.Show()
     End Sub
 End Class

@@ -9,6 +9,8 @@ Partial Public Class Form14
         Dim DuplicateX As New List(Of String)
         Dim DuplicateY As New List(Of String)
         Dim DuplicateZ As New List(Of String)
+        ' The options are read from the window the user sees, passed in by RunWorkerAsync.
+        Dim Form1 As Form1 = e.Argument
         String1ToSend = "Sorting Data..."
         String2ToSend = "Preparing data for processing. Stage 1 of 2."
         Dim NewX As Double

@@ -83,7 +83,7 @@ Partial Public Class Form14
         'NEW.. BACKGROUND WORKER FOR SORT
         String1ToSend = "Sorting Data..."
         String2ToSend = "Preparing data for processing. Stage 1 of 2."
-        BackgroundWorker2.RunWorkerAsync()
+        BackgroundWorker2.RunWorkerAsync(Form1)
         ' DoEvents keeps the form responsive while the sort runs. After CancelAsync the loop exits
         ' straight away, so the worker may still be running when the cancel path below starts.
         While BackgroundWorker2.IsBusy
@@ -263,7 +263,7 @@ Partial Public Class Form14
 
                     If OkayToGo = True Then
 
-                        BackgroundWorker1.RunWorkerAsync()
+                        BackgroundWorker1.RunWorkerAsync(Form1)
                         While BackgroundWorker1.IsBusy
                             Application.DoEvents()
                             If CancelBGW14 = True Then

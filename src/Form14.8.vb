@@ -10,6 +10,8 @@ Partial Public Class Form14
         Dim NewTMP As String = ""
         Dim LastTMP As String = ""
         Dim NeedsCurving As Boolean = False
+        ' The options are read from the window the user sees, passed in by RunWorkerAsync.
+        Dim Form1 As Form1 = e.Argument
 
         ' Sets the worker thread's culture so that "," or "." is taken as the decimal separator in
         ' number conversions made on this thread.

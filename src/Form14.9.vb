@@ -645,7 +645,7 @@ nextloop3:
         NumericUpDown8.Value = 0
         NumericUpDown9.Value = 100
     End Sub
-    Private Sub Form14_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub Form14_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
         Me.Location = Form1.Location
         Me.Size = New System.Drawing.Size(Me.MinimumSize.Width, Me.MinimumSize.Height)

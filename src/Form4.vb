@@ -1,3 +1,2 @@
 Public Class Form4
-    Inherits System.Windows.Forms.Form
 End Class
