@@ -9,25 +9,21 @@ Public Class DialogTests
     ''' <summary>The four points of Mesh in Form1's XYZ input, graphed by Form14.</summary>
     Private Function GraphedPoints() As XYZMesh.Form1
         Dim f = MainWindow()
-        f.ExportMESH = False
+        f.TabControl2.SelectedIndex = 0
         f.dt.Clear()
         ' The last row is empty: Mono's bound grid hides the last row it is given behind its new row.
         For Each p In {"1 10 1", "1 20 2", "2 10 3", "2 20 4", ""} : f.dt.Rows.Add(p.Split(" "c)) : Next
-        Graph().LoadInFromDGVForm1(f.DataGridView1)
+        f.GraphInputToolStripMenuItem.PerformClick()
         Pump()
         Return f
     End Function
 
     <Fact>
     Public Sub CustomColorsColourTheMeshCellsByTheLimits()
-        Dim f = MainWindow()
+        Dim f = GraphedPoints()
         Dim g = Graph()
-        f.dtCOPY = New DataTable
-        For c = 0 To 2 : f.dtCOPY.Columns.Add() : Next
-        For Each line In Mesh.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries) : f.dtCOPY.Rows.Add(line.Split(vbTab)) : Next
-        f.DataGridView2.DataSource = f.dtCOPY
-        f.ExportMESH = True
-        g.LoadMeshIntoFromOpen()
+        f.ConvertToMESHToolStripMenuItem.PerformClick()
+        Pump()
         g.ColorVariantValuesToolStripMenuItem.PerformClick()
         g.CustomColorsToolStripMenuItem.PerformClick()
         Dim d = XYZMesh.My.MyProject.Forms.Form19
@@ -36,24 +32,23 @@ Public Class DialogTests
         d.TextBox2.Text = "2" : d.ComboBox13.Text = "Lime"
         d.TextBox3.Text = "1" : d.ComboBox14.Text = "Navy"
         d.Button1.PerformClick()
-        Assert.Equal(Color.Gold, f.DataGridView2.Rows(2).Cells(2).Style.BackColor)
-        Assert.Equal(Color.Lime, f.DataGridView2.Rows(2).Cells(1).Style.BackColor)
-        Assert.Equal(Color.Navy, f.DataGridView2.Rows(1).Cells(1).Style.BackColor)
+        Dim cells = (From r In f.DataGridView2.Rows.Cast(Of DataGridViewRow).Skip(1) Where Not r.IsNewRow
+                     From c In r.Cells.Cast(Of DataGridViewCell).Skip(1) Select c).ToList
+        Assert.All(cells, Sub(c) Assert.Equal(If(c.Value >= 4, Color.Gold, If(c.Value >= 2, Color.Lime, Color.Navy)), c.Style.BackColor))
         ' A limit that is no number leaves it and the ones below it as they were.
         d.TextBox1.Text = "3" : d.TextBox2.Text = "x" : d.TextBox3.Text = "0"
         d.Button1.PerformClick()
         Assert.Equal({3.0, 2.0, 1.0}, {g.CustVal1, g.CustVal2, g.CustVal3})
-        Assert.Equal(Color.Gold, f.DataGridView2.Rows(2).Cells(1).Style.BackColor)
+        Assert.All(cells, Sub(c) Assert.Equal(If(c.Value >= 3, Color.Gold, If(c.Value >= 2, Color.Lime, Color.Navy)), c.Style.BackColor))
         d.Close()
-        f.ExportMESH = False
     End Sub
 
     <Fact>
     Public Sub CompareGraphsBothPastedGridsUntilClosed()
-        Dim f = MainWindow()
+        Dim f = GraphedPoints()
         Dim g = Graph()
+        f.CompareToolStripMenuItem.PerformClick()
         Dim cmp = XYZMesh.My.MyProject.Forms.Form20
-        cmp.Show()
         Clipboard.SetText(Mesh)
         cmp.Button1.PerformClick()
         Clipboard.SetText(Mesh.Replace(vbTab & "1" & vbTab & "2", vbTab & "11" & vbTab & "12"))
@@ -65,6 +60,7 @@ Public Class DialogTests
         cmp.Close()
         Pump()
         Assert.False(f.CompareWindow)
+        Assert.Equal({1.0, 4.0}, {g.lz, g.hz})
         Assert.True(compared)
         Assert.Equal({1.0, 12.0}, lowHigh)
     End Sub
