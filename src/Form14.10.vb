@@ -912,4 +912,161 @@ Partial Public Class Form14
     Private Sub SingleXToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SingleXToolStripMenuItem.Click
         uncheckGraphTypes(9)
     End Sub
+
+    Private Sub PointsToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles PointsToolStripMenuItem1.Click
+        DefaultInputChance(0)
+    End Sub
+
+    Private Sub LineToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles LineToolStripMenuItem1.Click
+        DefaultInputChance(1)
+    End Sub
+
+    ''' <summary>
+    ''' These menu items act as radio buttons. 0 is Points and 1 is Line, stored in
+    ''' DefaultInputChart.
+    ''' </summary>
+    Public Sub DefaultInputChance(ByVal n As Integer)
+        PointsToolStripMenuItem1.Checked = False
+        LineToolStripMenuItem1.Checked = False
+        If n = 0 Then PointsToolStripMenuItem1.Checked = True
+        If n = 1 Then LineToolStripMenuItem1.Checked = True
+        DefaultInputChart = n
+    End Sub
+
+    Private Sub PointsToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles PointsToolStripMenuItem2.Click
+        DefaultConvertChance(0)
+    End Sub
+
+    Private Sub LineToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles LineToolStripMenuItem2.Click
+        DefaultConvertChance(1)
+    End Sub
+
+    Private Sub MeshToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles MeshToolStripMenuItem1.Click
+        DefaultConvertChance(2)
+    End Sub
+
+    Private Sub SurfaceToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles SurfaceToolStripMenuItem2.Click
+        DefaultConvertChance(3)
+    End Sub
+
+    Private Sub TrianglesToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles TrianglesToolStripMenuItem1.Click
+        DefaultConvertChance(4)
+    End Sub
+
+    Private Sub HeatSolidToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HeatSolidToolStripMenuItem.Click
+        DefaultConvertChance(5)
+    End Sub
+
+    Private Sub HeatGridToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HeatGridToolStripMenuItem.Click
+        DefaultConvertChance(6)
+    End Sub
+
+    Private Sub SingleXToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles SingleXToolStripMenuItem1.Click
+        DefaultConvertChance(7)
+    End Sub
+
+    Private Sub SingleYToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles SingleYToolStripMenuItem1.Click
+        DefaultConvertChance(8)
+    End Sub
+
+    Private Sub LayeredToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles LayeredToolStripMenuItem1.Click
+        DefaultConvertChance(9)
+    End Sub
+
+    ''' <summary>
+    ''' These menu items act as radio buttons. Values 0 to 9 are stored in DefaultConvertChart, in
+    ''' the order PreformDefaultLoadConvert maps them to the graph types.
+    ''' </summary>
+    Public Sub DefaultConvertChance(ByVal n As Integer)
+        PointsToolStripMenuItem2.Checked = False
+        LineToolStripMenuItem2.Checked = False
+        MeshToolStripMenuItem1.Checked = False
+        SurfaceToolStripMenuItem2.Checked = False
+        TrianglesToolStripMenuItem1.Checked = False
+        HeatSolidToolStripMenuItem.Checked = False
+        HeatGridToolStripMenuItem.Checked = False
+        SingleXToolStripMenuItem1.Checked = False
+        SingleYToolStripMenuItem1.Checked = False
+        LayeredToolStripMenuItem1.Checked = False
+        If n = 0 Then PointsToolStripMenuItem2.Checked = True
+        If n = 1 Then LineToolStripMenuItem2.Checked = True
+        If n = 2 Then MeshToolStripMenuItem1.Checked = True
+        If n = 3 Then SurfaceToolStripMenuItem2.Checked = True
+        If n = 4 Then TrianglesToolStripMenuItem1.Checked = True
+        If n = 5 Then HeatSolidToolStripMenuItem.Checked = True
+        If n = 6 Then HeatGridToolStripMenuItem.Checked = True
+        If n = 7 Then SingleXToolStripMenuItem1.Checked = True
+        If n = 8 Then SingleYToolStripMenuItem1.Checked = True
+        If n = 9 Then LayeredToolStripMenuItem1.Checked = True
+        DefaultConvertChart = n
+    End Sub
+
+    Private Sub SingleWindowToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SingleWindowToolStripMenuItem.Click
+        Form1.Chart_Window_Style(True)
+    End Sub
+
+    Private Sub FloatingWindowToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles FloatingWindowToolStripMenuItem.Click
+        Form1.Chart_Window_Style(False)
+    End Sub
+
+    Private Sub AutoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AutoToolStripMenuItem.Click
+        Form1.Check_Origin_Options(1)
+    End Sub
+
+    Private Sub X0x0ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles X0x0ToolStripMenuItem.Click
+        Form1.Check_Origin_Options(2)
+    End Sub
+
+    Private Sub CustomToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CustomToolStripMenuItem.Click
+        Form6.ShowDialog()
+        Form1.Check_Origin_Options(3)
+    End Sub
+
+    Private Sub AutoMinAndMaxToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AutoMinAndMaxToolStripMenuItem.Click
+        LightingEffetsChance(1)
+        GlControl1.Invalidate()
+        RunColorDGV()
+    End Sub
+
+    Private Sub CustomMinAndMaxToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CustomMinAndMaxToolStripMenuItem.Click
+        LightingEffetsChance(2)
+        GlControl1.Invalidate()
+        RunColorDGV()
+        Form19.Show()
+    End Sub
+
+    ''' <summary>
+    ''' The range limit items follow the effect items: Color Variant spans the data's own minimum
+    ''' and maximum, Color Variant Values uses the custom range limits.
+    ''' </summary>
+    Private Sub ColorVariantToolStripMenuItem_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles ColorVariantToolStripMenuItem.CheckedChanged, ColorVariantValuesToolStripMenuItem.CheckedChanged
+        AutoMinAndMaxToolStripMenuItem.Checked = ColorVariantToolStripMenuItem.Checked
+        CustomMinAndMaxToolStripMenuItem.Checked = ColorVariantValuesToolStripMenuItem.Checked
+    End Sub
+
+    Private Sub ReverseMouseOrderToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ReverseMouseOrderToolStripMenuItem.Click
+        Form1.ReverseMouse = Not Form1.ReverseMouse
+        ReverseMouseOrderToolStripMenuItem.Checked = Form1.ReverseMouse
+    End Sub
+
+    Private Sub ReverseXYToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ReverseXYToolStripMenuItem.Click
+        Form1.ReverseXY = Not Form1.ReverseXY
+        ReverseXYToolStripMenuItem.Checked = Form1.ReverseXY
+    End Sub
+
+    Private Sub AutoZoomToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AutoZoomToolStripMenuItem.Click
+        AutoZoomScale = Not AutoZoomScale
+        AutoZoomToolStripMenuItem.Checked = AutoZoomScale
+    End Sub
+
+    Private Sub SplicersToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SplicersToolStripMenuItem.Click
+        SplicersToolStripMenuItem.Checked = Not SplicersToolStripMenuItem.Checked
+        TrackBar2.Visible = SplicersToolStripMenuItem.Checked
+        TrackBar3.Visible = SplicersToolStripMenuItem.Checked
+        TrackBar4.Visible = SplicersToolStripMenuItem.Checked
+        Label4.Visible = SplicersToolStripMenuItem.Checked
+        Label5.Visible = SplicersToolStripMenuItem.Checked
+        Label9.Visible = SplicersToolStripMenuItem.Checked
+        GlControl1.Invalidate()
+    End Sub
 End Class
