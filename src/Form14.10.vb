@@ -1036,12 +1036,15 @@ Partial Public Class Form14
     End Sub
 
     ''' <summary>
-    ''' The range limit items follow the effect items: Color Variant spans the data's own minimum
-    ''' and maximum, Color Variant Values uses the custom range limits.
+    ''' The two range limit items act as radio buttons that follow the effect items: Color Variant
+    ''' spans the data's own minimum and maximum, Color Variant Values uses the custom range
+    ''' limits. The other effects leave the pair as it is.
     ''' </summary>
     Private Sub ColorVariantToolStripMenuItem_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles ColorVariantToolStripMenuItem.CheckedChanged, ColorVariantValuesToolStripMenuItem.CheckedChanged
-        AutoMinAndMaxToolStripMenuItem.Checked = ColorVariantToolStripMenuItem.Checked
-        CustomMinAndMaxToolStripMenuItem.Checked = ColorVariantValuesToolStripMenuItem.Checked
+        If ColorVariantToolStripMenuItem.Checked Or ColorVariantValuesToolStripMenuItem.Checked Then
+            AutoMinAndMaxToolStripMenuItem.Checked = ColorVariantToolStripMenuItem.Checked
+            CustomMinAndMaxToolStripMenuItem.Checked = ColorVariantValuesToolStripMenuItem.Checked
+        End If
     End Sub
 
     Private Sub ReverseMouseOrderToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ReverseMouseOrderToolStripMenuItem.Click

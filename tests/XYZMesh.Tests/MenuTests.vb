@@ -1,0 +1,100 @@
+Public Class MenuTests
+    Private Shared Sub EnterGrid(f As XYZMesh.Form1)
+        f.dt.Rows.Clear()
+        For x = 1 To 3
+            For y = 1 To 3
+                f.dt.Rows.Add(x, y, x * y)
+            Next
+        Next
+        Pump()
+    End Sub
+
+    <Fact>
+    Public Sub DefaultConvertTypeIsUsedByTheNextConversion()
+        Dim f = MainWindow()
+        Dim g = Graph()
+        EnterGrid(f)
+        g.HeatGridToolStripMenuItem.PerformClick()
+        Assert.True(g.HeatGridToolStripMenuItem.Checked)
+        Assert.False(g.PointsToolStripMenuItem2.Checked)
+
+        g.ConvertToMeshWithGPU()
+        Pump()
+        Assert.Equal("Grid Heat", g.GraphType)
+        Assert.True(g.GridToolStripMenuItem.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub AutoZoomSetsTheZoomOnTheNextLoadOnlyWhileChecked()
+        Dim f = MainWindow()
+        Dim g = Graph()
+        EnterGrid(f)
+        g.AutoZoomToolStripMenuItem.PerformClick()
+        Assert.True(g.AutoZoomToolStripMenuItem.Checked)
+        g.LoadInFromDGVForm1(f.DataGridView1)
+        Assert.Equal(CDec(100 * (g.CZr / 4.5)), g.NumericUpDown9.Value)
+
+        g.AutoZoomToolStripMenuItem.PerformClick()
+        Assert.False(g.AutoZoomToolStripMenuItem.Checked)
+        g.NumericUpDown9.Value = 100
+        g.LoadInFromDGVForm1(f.DataGridView1)
+        Assert.Equal(100D, g.NumericUpDown9.Value)
+    End Sub
+
+    <Fact>
+    Public Sub ReverseMouseOrderMakesTheLeftButtonTurnAsTheRightDoes()
+        Dim f = MainWindow()
+        Dim g = Graph()
+        Dim raise = Sub(name As String, x As Integer, y As Integer)
+                        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.GlControl1, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+                    End Sub
+        g.ReverseMouseOrderToolStripMenuItem.PerformClick()
+        Assert.True(f.ReverseMouse)
+        Assert.True(g.ReverseMouseOrderToolStripMenuItem.Checked)
+        g.NumericUpDown1.Value = 270
+        g.NumericUpDown2.Value = 0
+        ' A left drag upwards near the left edge turns NumericUpDown2; a right drag turns NumericUpDown1.
+        raise("OnMouseDown", 5, 300)
+        raise("OnMouseMove", 5, 300 - 3 * CInt(Math.Round(g.GlControl1.Width * 0.125)))
+        Pump(300)
+        raise("OnMouseUp", 5, 300)
+        Assert.Equal(0D, g.NumericUpDown2.Value)
+        Assert.NotEqual(270D, g.NumericUpDown1.Value)
+
+        g.ReverseMouseOrderToolStripMenuItem.PerformClick()
+        Assert.False(f.ReverseMouse)
+        Assert.False(g.ReverseMouseOrderToolStripMenuItem.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub SplicersHideAndShowTheSpliceBarsAndLabels()
+        MainWindow()
+        Dim g = Graph()
+        Dim parts As Control() = {g.TrackBar2, g.TrackBar3, g.TrackBar4, g.Label4, g.Label5, g.Label9}
+        g.SplicersToolStripMenuItem.PerformClick()
+        Assert.False(g.SplicersToolStripMenuItem.Checked)
+        Assert.All(parts, Sub(c) Assert.False(c.Visible))
+        g.SplicersToolStripMenuItem.PerformClick()
+        Assert.True(g.SplicersToolStripMenuItem.Checked)
+        Assert.All(parts, Sub(c) Assert.True(c.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub RangeLimitsFollowTheColorVariantEffects()
+        Dim f = MainWindow()
+        Dim g = Graph()
+        g.CustomMinAndMaxToolStripMenuItem.PerformClick()
+        Assert.True(g.ColorVariantValuesToolStripMenuItem.Checked)
+        Assert.Equal(2, f.ColorPreference)
+        Assert.True(g.CustomMinAndMaxToolStripMenuItem.Checked)
+        Assert.False(g.AutoMinAndMaxToolStripMenuItem.Checked)
+        XYZMesh.My.MyProject.Forms.Form19.Close()
+
+        ' Lighting uses no range, so the pair keeps its choice; Color Variant spans the data's own range.
+        g.LightingToolStripMenuItem.PerformClick()
+        Assert.True(g.CustomMinAndMaxToolStripMenuItem.Checked)
+        g.ColorVariantToolStripMenuItem.PerformClick()
+        Assert.True(g.AutoMinAndMaxToolStripMenuItem.Checked)
+        Assert.False(g.CustomMinAndMaxToolStripMenuItem.Checked)
+    End Sub
+End Class
