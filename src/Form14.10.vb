@@ -1020,8 +1020,10 @@ Partial Public Class Form14
     End Sub
 
     Private Sub CustomToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CustomToolStripMenuItem.Click
+        ' Form6 closed without values falls back to Auto, which unchecks Custom again.
+        CustomToolStripMenuItem.Checked = True
         Form6.ShowDialog()
-        Form1.Check_Origin_Options(3)
+        If CustomToolStripMenuItem.Checked Then Form1.Check_Origin_Options(3)
     End Sub
 
     Private Sub AutoMinAndMaxToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AutoMinAndMaxToolStripMenuItem.Click

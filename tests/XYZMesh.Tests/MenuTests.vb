@@ -18,10 +18,29 @@ Public Class MenuTests
         Assert.True(g.HeatGridToolStripMenuItem.Checked)
         Assert.False(g.PointsToolStripMenuItem2.Checked)
 
-        g.ConvertToMeshWithGPU()
+        f.ConvertToMESHToolStripMenuItem.PerformClick()
         Pump()
         Assert.Equal("Grid Heat", g.GraphType)
         Assert.True(g.GridToolStripMenuItem.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub CustomOriginTakesTheValuesEnteredInForm6()
+        MainWindow()
+        Dim g = Graph()
+        Dim f6 = XYZMesh.My.MyProject.Forms.Form6
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               t.Stop()
+                               f6.TextBox1.Text = "1" : f6.TextBox2.Text = "2" : f6.TextBox3.Text = "3"
+                               f6.Button1.PerformClick()
+                               f6.Close()
+                           End Sub
+        t.Start()
+        g.CustomToolStripMenuItem.PerformClick()
+        Assert.True(g.CustomToolStripMenuItem.Checked)
+        Assert.False(g.AutoToolStripMenuItem.Checked)
+        Assert.Equal({1.0, 2.0, 3.0}, {g.cx_0, g.cy_0, g.cz_0})
     End Sub
 
     <Fact>
