@@ -63,6 +63,7 @@ Public Class Form1
         FloatingWindowToolStripMenuItem.Checked = Not [single]
         Form14.SingleWindowToolStripMenuItem.Checked = [single]
         Form14.FloatingWindowToolStripMenuItem.Checked = Not [single]
+        Form14.Hide()
         If [single] Then
             Form14.TopLevel = False
             Form14.FormBorderStyle = FormBorderStyle.None
@@ -74,6 +75,9 @@ Public Class Form1
             Form14.FormBorderStyle = FormBorderStyle.Sizable
             Form14.Dock = DockStyle.None
         End If
+        ' Under Mono a new ShowInTaskbar value makes the window anew, so the floating graph becomes a
+        ' window of its own instead of staying under the handle it had inside Panel2.
+        Form14.ShowInTaskbar = Not [single]
         Form14.Show()
     End Sub
 

@@ -111,6 +111,8 @@ Partial Public Class Form14
         zzz = 100000000000000.0
 
         For rowIdx As Integer = 0 To dgv_u.Rows.Count - 1
+            ' The grid's empty row for new input reads as Nothing, which converts to 0, 0, 0.
+            If dgv_u.Rows(rowIdx).IsNewRow Then Exit For
             xxx = 100000000000000.0
             yyy = 100000000000000.0
             zzz = 100000000000000.0
