@@ -5,6 +5,8 @@ Partial Public Class Form14
 
     <Obsolete>
     Private Sub Form14_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono raises Load again each time the window is made anew (floating, docking again).
+        If loaded Then Exit Sub
         uncheckGraphTypes(7)
         loaded = True
         GL.ClearColor(Color.Black)

@@ -2996,6 +2996,7 @@ Partial Public Class Form14
             Dim ltz As New List(Of Double)
 
             For xyzq As Integer = 0 To Form1.DataGridView1.Rows.Count - 1
+                If Form1.DataGridView1.Rows(xyzq).IsNewRow Then Exit For
                 Try
                     ltx.Add(Form1.DataGridView1.Rows(xyzq).Cells(0).Value)
                     lty.Add(Form1.DataGridView1.Rows(xyzq).Cells(1).Value)
@@ -3534,6 +3535,7 @@ Partial Public Class Form14
             Dim xllist As New List(Of String)
             Dim yllist As New List(Of String)
             For xyzq As Long = 0 To Form1.DataGridView1.Rows.Count - 1
+                If Form1.DataGridView1.Rows(xyzq).IsNewRow Then Exit For
                 Try
                     xllist.Add(Form1.DataGridView1.Rows(xyzq).Cells(0).Value)
                     yllist.Add(Form1.DataGridView1.Rows(xyzq).Cells(1).Value)
