@@ -1,4 +1,5 @@
 Public Class ConvertTests
+    Inherits ProgramTest
     ''' <summary>Puts the points in the input grid, sets the options and runs the Convert command.</summary>
     Private Function Convert(ByVal points As String, Optional ByVal decimals As String = "2",
                              Optional ByVal fill As Integer = 5, Optional ByVal sort As Integer = 6) As DataTable

@@ -3,16 +3,19 @@
 ''' the distance calculator.
 ''' </summary>
 Public Class DialogTests
+    Inherits ProgramTest
     ''' <summary>Heights 1 to 4 on X 1-2 and Y 10-20, the way a spreadsheet copies a MESH.</summary>
     Private Const Mesh As String = vbTab & "10" & vbTab & "20" & vbCrLf & "1" & vbTab & "1" & vbTab & "2" & vbCrLf & "2" & vbTab & "3" & vbTab & "4" & vbCrLf
 
-    ''' <summary>The four points of Mesh in Form1's XYZ input, graphed by Form14.</summary>
+    ''' <summary>A 3 by 3 grid of heights 1 to 4 in Form1's XYZ input (the least that converts), graphed.</summary>
     Private Function GraphedPoints() As XYZMesh.Form1
         Dim f = MainWindow()
         f.TabControl2.SelectedIndex = 0
         f.dt.Clear()
-        ' The last row is empty: Mono's bound grid hides the last row it is given behind its new row.
-        For Each p In {"1 10 1", "1 20 2", "2 10 3", "2 20 4", ""} : f.dt.Rows.Add(p.Split(" "c)) : Next
+        For Each p In {"1 10 1", "1 20 2", "1 30 3", "2 10 2", "2 20 3", "2 30 4", "3 10 1", "3 20 2", "3 30 3"} : f.dt.Rows.Add(p.Split(" "c)) : Next
+        ' Mono's grid leaves out the last row added to its table in code; binding again shows all.
+        f.DataGridView1.DataSource = Nothing
+        f.DataGridView1.DataSource = f.dt
         f.GraphInputToolStripMenuItem.PerformClick()
         Pump()
         Return f

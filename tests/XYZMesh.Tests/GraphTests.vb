@@ -1,4 +1,5 @@
 Public Class GraphTests
+    Inherits ProgramTest
     ''' <summary>Counts the pixels on screen inside the graph that are not the dark background.</summary>
     Private Function LitPixels(ByVal g As XYZMesh.Form14) As Integer
         Dim r = Rectangle.Intersect(Screen.PrimaryScreen.Bounds, g.GlControl1.RectangleToScreen(g.GlControl1.ClientRectangle))

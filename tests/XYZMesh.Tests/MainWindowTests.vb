@@ -1,4 +1,5 @@
 Public Class MainWindowTests
+    Inherits ProgramTest
     <Fact>
     Public Sub CommandsGraphTheInputAndThePastedMeshAndHelpShowsTheControls()
         Dim f = MainWindow()

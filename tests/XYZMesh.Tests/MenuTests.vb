@@ -1,4 +1,5 @@
 Public Class MenuTests
+    Inherits ProgramTest
     Private Shared Sub EnterGrid(f As XYZMesh.Form1)
         f.dt.Rows.Clear()
         For x = 1 To 3

@@ -23,3 +23,16 @@ Module Program
         Loop While Date.Now < t
     End Sub
 End Module
+
+''' <summary>
+''' xunit makes a new test class instance for each test: each test starts the program anew, on
+''' new default instances, as a new start of the program does.
+''' </summary>
+Public MustInherit Class ProgramTest
+    Protected Sub New()
+        With XYZMesh.My.MyProject.Forms
+            .Form1 = Nothing : .Form14 = Nothing : .Form15 = Nothing : .Form19 = Nothing
+            .Form20 = Nothing : .Form21 = Nothing : .Form9 = Nothing : .Form6 = Nothing
+        End With
+    End Sub
+End Class
