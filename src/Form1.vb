@@ -27,7 +27,6 @@ Public Class Form1
     Public ColorPreference As Integer
     Public meshLstL As List(Of String)
 
-
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dt.Columns.Add("X")
         dt.Columns.Add("Y")
