@@ -78,6 +78,15 @@ Public Class Form1
         ' window of its own instead of staying under the handle it had inside Panel2.
         Form14.ShowInTaskbar = Not [single]
         Form14.Show()
+        ' Mono's SplitContainer can push the fixed lower panel (the controls) below its bottom edge
+        ' when the form grows again, and the remade window leaves the up-downs' arrows unshown.
+        With Form14.SplitContainer1
+            .SplitterDistance = .Height - .Panel2.Height - .SplitterWidth
+            For Each n In .Panel2.Controls.OfType(Of NumericUpDown)()
+                n.Controls(0).Hide()
+                n.Controls(0).Show()
+            Next
+        End With
     End Sub
 
     ''' <summary>

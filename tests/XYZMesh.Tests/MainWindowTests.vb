@@ -30,21 +30,32 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub TheGraphFloatsAndClosingItDocksItAgain()
+    Public Sub TheGraphFloatsAndDocksWithItsControlsAndClosingItDocksItAgain()
         Dim f = MainWindow()
         Dim g = Graph()
-        f.Chart_Window_Style(False)
+        Dim controlsHeight = g.SplitContainer1.Panel2.Height
+        ' The controls panel keeps its height and stays inside the window's bottom edge.
+        Dim controlsShown = Sub() Assert.Equal(g.SplitContainer1.Height - controlsHeight, g.SplitContainer1.Panel2.Top)
+        f.FloatingWindowToolStripMenuItem.PerformClick()
         Pump()
         Assert.True(g.TopLevel And g.Visible)
         Assert.Null(g.Parent)
         Assert.True(f.FloatingWindowToolStripMenuItem.Checked And g.FloatingWindowToolStripMenuItem.Checked)
         Assert.False(g.SingleWindowToolStripMenuItem.Checked)
+        controlsShown()
+        f.FloatingWindowToolStripMenuItem.PerformClick()
+        Pump()
+        Assert.Same(f.SplitContainer1.Panel2, g.Parent)
+        controlsShown()
+        g.FloatingWindowToolStripMenuItem.PerformClick()
+        Pump()
         g.Close()
         Pump()
         Assert.False(g.IsDisposed)
         Assert.Same(f.SplitContainer1.Panel2, g.Parent)
         Assert.False(f.FloatingWindowToolStripMenuItem.Checked Or g.FloatingWindowToolStripMenuItem.Checked)
         Assert.True(g.SingleWindowToolStripMenuItem.Checked)
+        controlsShown()
     End Sub
 
     <Fact>
