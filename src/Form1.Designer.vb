@@ -314,6 +314,9 @@ Partial Class Form1
         '
         'DataGridView1
         '
+        Me.DataGridView1.Columns.Add("X", "X")
+        Me.DataGridView1.Columns.Add("Y", "Y")
+        Me.DataGridView1.Columns.Add("Z", "Z")
         Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.TabIndex = 0

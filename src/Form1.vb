@@ -31,15 +31,27 @@ Public Class Form1
         dt.Columns.Add("X")
         dt.Columns.Add("Y")
         dt.Columns.Add("Z")
-        DataGridView1.DataSource = dt
         Chart_Window_Style(True)
         Form14.DefaultColors()
         Form7.Show()
         Label19Update()
     End Sub
 
+    ''' <summary>
+    ''' Keeps dt as the copy of the points in DataGridView1, without the grid's new row.
+    ''' </summary>
+    Private Sub DataGridView1_Changed(sender As Object, e As EventArgs) Handles DataGridView1.CellValueChanged, DataGridView1.RowsRemoved
+        dt.Rows.Clear()
+        For Each row As DataGridViewRow In DataGridView1.Rows
+            If Not row.IsNewRow Then dt.Rows.Add(row.Cells(0).Value, row.Cells(1).Value, row.Cells(2).Value)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' dtCOPY holds the MESH with its Y header row and X header column, which are not counted.
+    ''' </summary>
     Public Sub Label19Update()
-        Label19.Text = "Points entered: " & dt.Rows.Count & "   MESH: " & dtCOPY.Columns.Count & " x " & dtCOPY.Rows.Count
+        Label19.Text = "Points entered: " & dt.Rows.Count & "   MESH: " & Math.Max(dtCOPY.Columns.Count - 1, 0) & " x " & Math.Max(dtCOPY.Rows.Count - 1, 0)
     End Sub
 
     Public Sub clearTheDGV2withButton()

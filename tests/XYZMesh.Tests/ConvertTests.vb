@@ -4,13 +4,8 @@ Public Class ConvertTests
     Private Function Convert(ByVal points As String, Optional ByVal decimals As String = "2",
                              Optional ByVal fill As Integer = 5, Optional ByVal sort As Integer = 6) As DataTable
         Dim f = MainWindow()
-        f.dt.Rows.Clear()
-        For Each p In points.Split(" "c)
-            f.dt.Rows.Add(p.Split(";"c))
-        Next
-        ' Mono's grid leaves out the last row added to its table in code; binding again shows all.
-        f.DataGridView1.DataSource = Nothing
-        f.DataGridView1.DataSource = f.dt
+        f.DataGridView1.Rows.Clear()
+        TypePoints(f, points.Replace(" "c, ","c).Replace(";"c, " "c).Split(","c))
         f.ComboBox7.Text = decimals
         CType(f.GroupBox1.Controls("RadioButton" & fill), RadioButton).Checked = True
         CType(f.GroupBox2.Controls("RadioButton" & sort), RadioButton).Checked = True
@@ -39,7 +34,7 @@ Public Class ConvertTests
         Assert.Equal("3 4", Row(m, 3).Substring(0, 3))
         Assert.NotEqual("", m.Rows(3)(3).ToString())
         Assert.False(MainWindow().ShowLoadingWindow)
-        Assert.Contains("MESH: 4 x 4", MainWindow().Label19.Text)
+        Assert.Contains("MESH: 3 x 3", MainWindow().Label19.Text)
     End Sub
 
     <Fact>

@@ -11,11 +11,7 @@ Public Class DialogTests
     Private Function GraphedPoints() As XYZMesh.Form1
         Dim f = MainWindow()
         f.TabControl2.SelectedIndex = 0
-        f.dt.Clear()
-        For Each p In {"1 10 1", "1 20 2", "1 30 3", "2 10 2", "2 20 3", "2 30 4", "3 10 1", "3 20 2", "3 30 3"} : f.dt.Rows.Add(p.Split(" "c)) : Next
-        ' Mono's grid leaves out the last row added to its table in code; binding again shows all.
-        f.DataGridView1.DataSource = Nothing
-        f.DataGridView1.DataSource = f.dt
+        TypePoints(f, {"1 10 1", "1 20 2", "1 30 3", "2 10 2", "2 20 3", "2 30 4", "3 10 1", "3 20 2", "3 30 3"})
         f.GraphInputToolStripMenuItem.PerformClick()
         Pump()
         Return f

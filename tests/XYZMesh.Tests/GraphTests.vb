@@ -25,14 +25,7 @@ Public Class GraphTests
         Assert.True(g.DarkToolStripMenuItem.Checked)
         Assert.Equal("Points", g.GraphType)
         Dim before = LitPixels(g)
-        For i As Integer = 0 To 3
-            For j As Integer = 0 To 3
-                f.dt.Rows.Add(i * 10, j * 10, 20 + i * j)
-            Next
-        Next
-        ' Mono's grid leaves out the last row added to its table in code; binding again shows all.
-        f.DataGridView1.DataSource = Nothing
-        f.DataGridView1.DataSource = f.dt
+        TypePoints(f, From i In Enumerable.Range(0, 4) From j In Enumerable.Range(0, 4) Select $"{i * 10} {j * 10} {20 + i * j}")
         g.LoadInFromDGVForm1(f.DataGridView1)
         Pump(500)
         Assert.Equal({0.0, 30.0, 20.0, 29.0}, {g.lx, g.hx, g.lz, g.hz})

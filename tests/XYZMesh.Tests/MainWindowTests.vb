@@ -4,16 +4,14 @@ Public Class MainWindowTests
     Public Sub CommandsGraphTheInputAndThePastedMeshAndHelpShowsTheControls()
         Dim f = MainWindow()
         Dim g = Graph()
-        f.dt.Rows.Clear()
-        f.dt.Rows.Add("1", "5", "2")
-        f.dt.Rows.Add("4", "6", "3")
-        f.dt.Rows.Add("2", "8", "7")
-        f.DataGridView1.DataSource = Nothing
-        f.DataGridView1.DataSource = f.dt
+        TypePoints(f, {"1 5 2", "4 6 3", "2 8 7"})
         f.GraphInputToolStripMenuItem.PerformClick()
         Assert.False(f.ExportMESH)
         Assert.Equal({1.0, 4.0, 5.0, 8.0, 2.0, 7.0}, {g.lx, g.hx, g.ly, g.hy, g.lz, g.hz})
         Assert.Contains("Points entered: 3", f.Label19.Text)
+        ' dt holds the grid's points and follows a removed row.
+        f.DataGridView1.Rows.RemoveAt(0)
+        Assert.Equal({"4 6 3", "2 8 7"}, f.dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
 
         Clipboard.SetText("" & vbTab & "10" & vbTab & "20" & vbCrLf & "1" & vbTab & "5" & vbTab & "6" & vbCrLf & "2" & vbTab & "7" & vbTab & "9" & vbCrLf)
         f.PasteMESHToolStripMenuItem.PerformClick()
@@ -62,11 +60,7 @@ Public Class MainWindowTests
     Public Sub EachOriginOptionMovesTheCentreOfTurningAndChecksItsItem()
         Dim f = MainWindow()
         Dim g = Graph()
-        f.dt.Rows.Clear()
-        f.dt.Rows.Add("2", "4", "6")
-        f.dt.Rows.Add("4", "8", "10")
-        f.DataGridView1.DataSource = Nothing
-        f.DataGridView1.DataSource = f.dt
+        TypePoints(f, {"2 4 6", "4 8 10"})
         f.GraphInputToolStripMenuItem.PerformClick()
         f.Check_Origin_Options(2)
         Assert.Equal({0.0, 0.0, 0.0}, {g.cx_0, g.cy_0, g.cz_0})

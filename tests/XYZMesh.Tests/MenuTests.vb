@@ -1,12 +1,7 @@
 Public Class MenuTests
     Inherits ProgramTest
     Private Shared Sub EnterGrid(f As XYZMesh.Form1)
-        f.dt.Rows.Clear()
-        For x = 1 To 3
-            For y = 1 To 3
-                f.dt.Rows.Add(x, y, x * y)
-            Next
-        Next
+        TypePoints(f, From x In Enumerable.Range(1, 3) From y In Enumerable.Range(1, 3) Select $"{x} {y} {x * y}")
         Pump()
     End Sub
 

@@ -14,6 +14,22 @@ Module Program
         Return XYZMesh.My.MyProject.Forms.Form14
     End Function
 
+    ''' <summary>
+    ''' Types each point ("x y z") into the input grid's new row, cell by cell, as a user does.
+    ''' </summary>
+    Public Sub TypePoints(ByVal f As XYZMesh.Form1, ByVal points As IEnumerable(Of String))
+        Dim g = f.DataGridView1
+        For Each p In points
+            Dim r = g.NewRowIndex
+            For c = 0 To 2
+                g.CurrentCell = g.Rows(r).Cells(c)
+                g.BeginEdit(True)
+                g.EditingControl.Text = p.Split(" "c)(c)
+                g.EndEdit()
+            Next
+        Next
+    End Sub
+
     ''' <summary>Lets the window handle what is queued (paint, timers, worker completions).</summary>
     Public Sub Pump(Optional ByVal ms As Integer = 200)
         Dim t = Date.Now.AddMilliseconds(ms)
