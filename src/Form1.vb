@@ -99,6 +99,10 @@ Public Class Form1
                 n.Controls(0).Show()
             Next
         End With
+        ' The graph's first picture at its new size comes out shifted under Mono: it is drawn again
+        ' once the window has settled.
+        Application.DoEvents()
+        Updateline()
     End Sub
 
     ''' <summary>
