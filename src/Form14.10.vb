@@ -133,8 +133,8 @@ Partial Public Class Form14
             End If
 
             ' This fills gaps in the axes. Spacing is measured on sorted copies so each gap is
-            ' between true neighbours. X's average spacing is its total span divided by its number
-            ' of gaps. A gap wider than 1.25 times that average gets Round(gap / average) new
+            ' between true neighbours. Each axis's average spacing is its total span divided by its
+            ' number of gaps. A gap wider than 1.25 times that average gets Round(gap / average) new
             ' values, stepping by the average from the lower neighbour. For X = 0,1,2,3,4,7 the
             ' average is 7/5 = 1.4. The gap of 3 exceeds 1.75, so Round(2.14) = 2 values, 5.4 and
             ' 6.8, are added.
@@ -185,7 +185,7 @@ Partial Public Class Form14
                     WorkingTotalY = WorkingTotalY + (CurrValY2 - CurrValY1)
                 Next
 
-                ActualAvYDist = WorkingTotalY / GlPointsY2Work.Count
+                ActualAvYDist = WorkingTotalY / YiCount
 
                 For I As Integer = 1 To XiCount
 
@@ -276,7 +276,7 @@ Partial Public Class Form14
 
         ' UpTo is only the progress denominator. A match exits before UpToNow is bumped, so only
         ' non-matching comparisons are counted.
-        Dim UpTo As Long = (lsty2.Count * lstx2.Count) * lstz.Count
+        Dim UpTo As Long = (CLng(lsty2.Count) * lstx2.Count) * lstz.Count
         Dim UpToNow As Long = 0
 
 
@@ -363,7 +363,7 @@ Partial Public Class Form14
                                 End If
                             Else
 
-                                If lstz(zz) = CStr(NullVal) Or CDbl(lstz(zz)) = CDbl(CStr(NullVal).Replace(".", ",")) Then
+                                If lstz(zz) = CStr(NullVal) Or CDbl(lstz(zz).Replace(ds, ".")) = NullVal Then
                                     zv = ""
                                 Else
                                     zv = Math.Round(CDbl(lstz(zz).Replace(ds, ".")), RndVal)
@@ -591,6 +591,8 @@ Partial Public Class Form14
                     curfiltr = sf.FileName
                     bmp.Save(curfiltr)
                 Else
+                    bmp.Dispose()
+                    g.Dispose()
                     Exit Sub
                 End If
 

@@ -58,9 +58,10 @@ Partial Public Class Form14
                             lstx.RemoveAt(c)
                             lsty.RemoveAt(c)
                             lstz.RemoveAt(c)
+                            ' The current row moves down a slot only when an entry before it goes.
+                            If c < i - 1 - Rows Then i -= 1
                             ' Steps back so the entry that slid into slot c is also compared.
                             c -= 1
-                            i -= 1
                         End If
                     Next
                 Catch ex As Exception

@@ -2626,8 +2626,8 @@ Partial Public Class Form14
                     changedate1 = System.Linq.Enumerable.ToList(System.Linq.Enumerable.Distinct(SurfY))
                     changedate2 = System.Linq.Enumerable.ToList(System.Linq.Enumerable.Distinct(SurfX))
 
-                    changedate1.Sort()
-                    changedate2.Sort()
+                    changedate1.Sort(Function(a, b) Val(a.Replace(ds, ".")).CompareTo(Val(b.Replace(ds, "."))))
+                    changedate2.Sort(Function(a, b) Val(a.Replace(ds, ".")).CompareTo(Val(b.Replace(ds, "."))))
                     Dim q1x As Double = NullVal
                     Dim q1y As Double = NullVal
                     Dim q1z As Double = NullVal
@@ -2677,6 +2677,7 @@ Partial Public Class Form14
                             Dim valy As String = ""
 
                             For i1 As Integer = 1 To 4
+                                findfirst = -1
                                 If i1 = 2 Then
                                     valx = changedate2(y + 1)
                                     valy = changedate1(x)
@@ -2774,8 +2775,9 @@ Partial Public Class Form14
 
                             Next
                             ' A cell is drawn only if all four corners were found, as two
-                            ' triangles: 1-2-3 and 3-4-1.
-                            If Not q1x = NullVal And Not q2x = NullVal And Not q3x = NullVal And Not q4x = NullVal Then
+                            ' triangles: 1-2-3 and 3-4-1. A corner's drawn X is 0 at the centre,
+                            ' so the found heights tell which corners were found.
+                            If Not realZ1 = NullVal And Not realZ2 = NullVal And Not realZ3 = NullVal And Not realZ4 = NullVal Then
                                 For i1 As Integer = 1 To 6
                                     Dim qxdd As Double = NullVal
                                     Dim qydd As Double = NullVal
@@ -3180,7 +3182,7 @@ Partial Public Class Form14
                         yv = dtbb.Rows(zq)(1) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
                         zv = (lz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
 
-                        GL.Vertex3(zv, yv, xv)
+                        GL.Vertex3(xv, yv, zv)
                     Next
                     GL.End()
                 Next

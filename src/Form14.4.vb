@@ -89,9 +89,11 @@ Partial Public Class Form14
         SurfX.Clear()
         SurfY.Clear()
 
-        ' When the flag is True, ds is not set here and keeps whatever it already held.
+        ' The flag picks the data's decimal separator: True ".", False ",".
         If Form1.PeriodT_OR_CommaF = False Then
             ds = ","
+        Else
+            ds = "."
         End If
 
 

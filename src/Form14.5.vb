@@ -85,7 +85,7 @@ Partial Public Class Form14
         String2ToSend = "Preparing data for processing. Stage 1 of 2."
         BackgroundWorker2.RunWorkerAsync(Form1)
         ' DoEvents keeps the form responsive while the sort runs. After CancelAsync the loop exits
-        ' straight away, so the worker may still be running when the cancel path below starts.
+        ' straight away; the cancel path below waits for the worker to stop before it goes on.
         While BackgroundWorker2.IsBusy
             Application.DoEvents()
             If CancelBGW14 = True Then
@@ -98,6 +98,9 @@ Partial Public Class Form14
         ' Cancelling returns the Form1 export flags to the 3D-only state and clears the output
         ' grid before redrawing.
         If CancelBGW = True Then
+            While BackgroundWorker2.IsBusy
+                Application.DoEvents()
+            End While
             CancelBGW = False
             Form1.Export3D = True
             Form1.ExportXYZ = False
@@ -138,6 +141,7 @@ Partial Public Class Form14
             ' here once the sort has finished.
             If CancelBGW14 = True Then
                 Form15.Hide()
+                Form1.ShowLoadingWindow = False
                 If WayToFreakinBig = True Then
                     MsgBox("There are too many datapoints to convert to a mesh. Please either lower the Decimal points or Optimize for Excel.")
                 End If
@@ -281,6 +285,9 @@ Partial Public Class Form14
 
                 'BGW IS DONE AT THIS POINT, FIND OUT IF WE CANCELED.
                 If CancelBGW2 = True Then
+                    While BackgroundWorker1.IsBusy
+                        Application.DoEvents()
+                    End While
                     CancelBGW2 = False
                     Form1.Export3D = True
                     Form1.ExportXYZ = False
@@ -455,6 +462,7 @@ Partial Public Class Form14
 
         dtFind.Columns.Add(New DataColumn("X"))
         dtFind.Columns.Add(New DataColumn("Y"))
+        dtFind.Columns.Add(New DataColumn("Z"))
 
         dtFind.Columns("X").AllowDBNull = True
         dtFind.Columns("Y").AllowDBNull = True
@@ -469,10 +477,10 @@ Partial Public Class Form14
         Dim RowAndCollumn As Integer
 
         ' dtFind has (X,Y) as its primary key, so a repeated pair throws on Add and is skipped.
-        ' Only the first occurrence of each pair is kept.
+        ' Only the first occurrence of each pair is kept, with its Z.
         For i As Integer = 0 To Form1.dt.Rows.Count - 1
             Try
-                dtFind.Rows.Add(Form1.dt.Rows(i).Item(0), Form1.dt.Rows(i).Item(1))
+                dtFind.Rows.Add(Form1.dt.Rows(i).Item(0), Form1.dt.Rows(i).Item(1), Form1.dt.Rows(i).Item(2))
             Catch ex As Exception
             End Try
         Next
@@ -565,7 +573,7 @@ Partial Public Class Form14
                     Form1.dtNE.Rows(i).Delete()
                     i = i - 1
                 Else
-                    Form1.dtNE.Rows(i).Item(2) = Form1.dt.Rows(index + 1).Item(2)
+                    Form1.dtNE.Rows(i).Item(2) = row.Item(2)
                 End If
             Next
         Catch ex As Exception

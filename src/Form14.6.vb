@@ -41,7 +41,10 @@ Partial Public Class Form14
             AdjustTheTracks()
 
             ' The first grid is copied here because lstx, lsty and lstz are cleared and reused for
-            ' the second grid below.
+            ' the second grid below. The copies of an earlier comparison are dropped first.
+            lstx3.Clear()
+            lsty3.Clear()
+            lstz3.Clear()
             lstx3.AddRange(lstx)
             lsty3.AddRange(lsty)
             lstz3.AddRange(lstz)
@@ -83,20 +86,23 @@ Partial Public Class Form14
             For x = 1 To Form20.CPdt2.Rows.Count - 1
                 lstx.Add(Form20.CPdt2.Rows(x)(0) + cx_0Offset)
                 For y = 1 To Form20.CPdt2.Columns.Count - 1
-                    ' A cell that fails to convert is skipped, and the loop goes on with the next
-                    ' cell.
+                    ' A cell that fails to convert is kept as an empty height, so the later heights
+                    ' stay in their places, and the loop goes on with the next cell.
                     Try
                         If x = 1 Then
                             lsty.Add(Form20.CPdt2.Rows(0)(y) + CenterAdjustY)
                         End If
                         lstz.Add(Form20.CPdt2.Rows(x)(y) - cz_0Offset)
                     Catch ex As Exception
-
+                        lstz.Add("")
                     End Try
 
                 Next
             Next
 
+            lstx4.Clear()
+            lsty4.Clear()
+            lstz4.Clear()
             lstx4.AddRange(lstx)
             lsty4.AddRange(lsty)
             lstz4.AddRange(lstz)
@@ -218,11 +224,11 @@ Partial Public Class Form14
         SurfX.Clear()
         SurfY.Clear()
 
-        ' Distinct values are sorted as strings, not numbers, so "10" comes before "9".
+        ' Distinct values are sorted as numbers, so "9" comes before "10".
         Dim q1 As List(Of String) = lsty.Distinct.ToList
         Dim q2 As List(Of String) = lstx.Distinct.ToList
-        q1.Sort()
-        q2.Sort()
+        q1.Sort(Function(a, b) Val(a.Replace(ds, ".")).CompareTo(Val(b.Replace(ds, "."))))
+        q2.Sort(Function(a, b) Val(a.Replace(ds, ".")).CompareTo(Val(b.Replace(ds, "."))))
         SurfX = q2
         SurfY = q1
     End Sub
@@ -390,12 +396,13 @@ Partial Public Class Form14
             For YY As Long = ToRs To BoRs
                 Dim ToBo As Double = 0
                 Dim Op As Double = 0
+                ' Op is spread evenly over the ToRs + BoRs steps between the two neighbours.
                 If BoZs > ToZs Then
                     Op = BoZs - ToZs
-                    ToBo = Op * (Op / (ToRs - BoRs))
+                    ToBo = ToZs + Op * (YY / (ToRs + BoRs))
                 ElseIf BoZs < ToZs Then
                     Op = ToZs - BoZs
-                    ToBo = Op * (Op / (ToRs - BoRs))
+                    ToBo = ToZs - Op * (YY / (ToRs + BoRs))
                 Else
                     ToBo = BoZs
                 End If

@@ -95,6 +95,7 @@ TryAgainFor4:
         If highinum - lowimum < 10 Or highinum = 0 Then
             lhvx = lhvx + 1
             I4 = 0
+            If lhvx >= 1000 Then I4 = 4
         Else
             I4 = 4
         End If
@@ -107,23 +108,29 @@ TryAgainFor5:
         If highinum - lowimum < 10 Or highinum = 0 Then
             lhvy = lhvy + 1
             I5 = 0
+            If lhvy >= 1000 Then I5 = 4
         Else
             I5 = 4
         End If
         I5 += 1
         If I5 < 4 Then GoTo TryAgainFor5
         Dim i6 As Integer = 0
+        ' Flat Z data overflows the whole-number range before the span is reached; the search
+        ' then keeps the multiplier it had, as GatherHighAndLow's does.
+        Try
 TryAgainFor6:
-        lowimum = lz * (10 ^ lhvz)
-        highinum = hz * (10 ^ lhvz)
-        If highinum - lowimum < 5 Or highinum = 0 Then
-            lhvz = lhvz + 1
-            i6 = 0
-        Else
-            i6 = 4
-        End If
-        i6 += 1
-        If i6 < 4 Then GoTo TryAgainFor6
+            lowimum = lz * (10 ^ lhvz)
+            highinum = hz * (10 ^ lhvz)
+            If highinum - lowimum < 5 Or highinum = 0 Then
+                lhvz = lhvz + 1
+                i6 = 0
+            Else
+                i6 = 4
+            End If
+            i6 += 1
+            If i6 < 4 Then GoTo TryAgainFor6
+        Catch ex As Exception
+        End Try
 
     End Sub
     Public Sub GatherHighAndLow()
@@ -299,6 +306,8 @@ TryAgainFor6:
             ' by 0.0005.
             cx_00 = CenterPoint(hx, lx) + (Me.NumericUpDown4.Value / 100000)
             Cy_00 = CenterPoint(hy, ly) + (Me.NumericUpDown3.Value / 100000)
+            cx_0 = cx_00
+            cy_0 = Cy_00
 
         End If
 
@@ -343,6 +352,7 @@ TryAgainFor6:
                 If highinum - lowimum < 10 Then
                     lhvx = lhvx + 1
                     I4 = 0
+                    If lhvx >= 1000 Then I4 = 4
                 Else
                     I4 = 4
                 End If
@@ -364,6 +374,7 @@ TryAgainFor6:
                 If highinum - lowimum < 10 Then
                     lhvy = lhvy + 1
                     I5 = 0
+                    If lhvy >= 1000 Then I5 = 4
                 Else
                     I5 = 4
                 End If
@@ -464,6 +475,7 @@ TryAgainFor6:
             If highinum - lowimum < 10 Then
                 lhvx = lhvx + 1
                 I4 = 0
+                If lhvx >= 1000 Then I4 = 4
             Else
                 I4 = 4
             End If
@@ -479,6 +491,7 @@ TryAgainFor6:
             If highinum - lowimum < 10 Then
                 lhvy = lhvy + 1
                 i5 = 0
+                If lhvy >= 1000 Then i5 = 4
             Else
                 i5 = 4
             End If
@@ -489,17 +502,20 @@ TryAgainFor6:
         TrackBar3.Value = TrackBar3.Maximum
 
         Dim I6 As Integer = 0
+        Try
 TryAgainFor6:
-        lowimum = lz * (10 ^ lhvz)
-        highinum = hz * (10 ^ lhvz)
-        If highinum - lowimum < 5 Or highinum = 0 Then
-            lhvz = lhvz + 1
-            I6 = 0
-        Else
-            I6 = 4
-        End If
-        I6 += 1
-        If I6 < 4 Then GoTo TryAgainFor6
+            lowimum = lz * (10 ^ lhvz)
+            highinum = hz * (10 ^ lhvz)
+            If highinum - lowimum < 5 Or highinum = 0 Then
+                lhvz = lhvz + 1
+                I6 = 0
+            Else
+                I6 = 4
+            End If
+            I6 += 1
+            If I6 < 4 Then GoTo TryAgainFor6
+        Catch ex As Exception
+        End Try
 
         Try
             Dim DG As DataGridView

@@ -200,18 +200,17 @@ Partial Public Class Form14
 
     End Sub
     ''' <summary>
-    ''' Both branches add the offset to the larger endpoint. Start 10, End 4, HowMany 3, i 1 gives
-    ''' 12, and Start 2, End 8 gives 10. HowManyBetween 0 gives Infinity or NaN rather than an
-    ''' exception.
+    ''' Steps from StartVal towards EndVal. Start 10, End 4, HowMany 3, i 1 gives 8, and Start 2,
+    ''' End 8 gives 4. HowManyBetween 0 gives Infinity or NaN rather than an exception.
     ''' </summary>
     Private Function RangeCalcuator(ByVal StartVal As Double, ByVal EndVal As Double, ByVal HowManyBetween As Integer, ByVal WhichOneIsCurrentlyCalculating As Integer)
         Dim lngResult As Double = 0
 
         If StartVal > EndVal Then
-            lngResult = (((StartVal - EndVal) / HowManyBetween) * WhichOneIsCurrentlyCalculating) + StartVal
+            lngResult = StartVal - (((StartVal - EndVal) / HowManyBetween) * WhichOneIsCurrentlyCalculating)
             Return lngResult
         Else
-            lngResult = (((EndVal - StartVal) / HowManyBetween) * WhichOneIsCurrentlyCalculating) + EndVal
+            lngResult = (((EndVal - StartVal) / HowManyBetween) * WhichOneIsCurrentlyCalculating) + StartVal
             Return lngResult
         End If
     End Function
@@ -324,14 +323,14 @@ Partial Public Class Form14
             For y = 1 To dt.Columns.Count - 1
                 ' Column index xs matches the point's Y and row index ys matches its X. Two points
                 ' with the same X and Y leave only the later Z.
-                If dt.Rows(0)(y) = dtm.Rows(i)(1) Then
+                If CDbl(dt.Rows(0)(y)) = CDbl(dtm.Rows(i)(1)) Then
                     xs = y
                     Exit For
                 End If
             Next
 
             For x = 1 To dt.Rows.Count - 1
-                If dt.Rows(x)(0) = dtm.Rows(i)(0) Then
+                If CDbl(dt.Rows(x)(0)) = CDbl(dtm.Rows(i)(0)) Then
                     ys = x
                     Exit For
                 End If
@@ -395,10 +394,10 @@ Partial Public Class Form14
     End Sub
     Private Sub GlControl1_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GlControl1.MouseWheel
         ' The step is B+1 and always falls between 2 and 11. If the ranges sum to 0.4, B is 2 and
-        ' the step is 3. If the sum is 0.1, B falls below 1, is reset to 10, and the step is 11.
+        ' the step is 3. If the sum is 0.1, B falls below 1, is raised to 1, and the step is 2.
         Dim B As Double = (hy - ly + (hx - lx) + (hz - lz)) * 5
         If B > 10 Then B = 10
-        If B < 1 Then B = 10
+        If B < 1 Then B = 1
 
         ' Setting Value outside the control's Minimum or Maximum throws, and the exception is
         ' swallowed, so the wheel has no effect at the limits.

@@ -291,29 +291,28 @@ Partial Public Class Form14
                     GL.Color3(Color.FromArgb(255, r, g, b))
                     GL.Vertex3(xc1, yc1, zc1)
 
-                    ' Each point gets the next 24-bit colour index. b carries into g at 256 and g
-                    ' into r, so no point is ever drawn black. The counter advances only for
-                    ' points actually drawn, because empty or unparsable rows skip this.
-                    rgb += 1
-                    b += 1
-                    If b > 255 Then
-                        g += 1
-                        b = 0
-                    End If
-                    If g > 255 Then
-                        r += 1
-                        g = 0
-                    End If
-                    ' Drawing stops once r reaches 255, which caps how many points can be told
-                    ' apart by colour.
-                    If r = 255 Then
-                        GoTo nextloop3
-
-                    End If
-
                 Catch ex As Exception
                 End Try
 nextloop2:
+                ' Each list position gets the next 24-bit colour index, so the picked colour is
+                ' the position in the lists plus 1. b carries into g at 256 and g into r, so no
+                ' point is ever drawn black. Empty or unparsable rows use up their index too.
+                rgb += 1
+                b += 1
+                If b > 255 Then
+                    g += 1
+                    b = 0
+                End If
+                If g > 255 Then
+                    r += 1
+                    g = 0
+                End If
+                ' Drawing stops once r reaches 255, which caps how many points can be told
+                ' apart by colour.
+                If r = 255 Then
+                    GoTo nextloop3
+
+                End If
 
             Next
 nextloop3:
@@ -346,6 +345,8 @@ nextloop3:
         Dim newseccolorthree2er As Integer = CInt(bmp.GetPixel(0, 0).B.ToString)
 
         Dim newcolor2r As Color = Color.FromArgb(255, newseccolorthreer, newseccolorthree1er, newseccolorthree2er)
+        graphics.Dispose()
+        bmp.Dispose()
 
         Dim colorstring2r As String = newcolor2r.R & newcolor2r.G & newcolor2r.B
         Dim bvaluer As Double = newcolor2r.R * 256 * 256
@@ -444,6 +445,13 @@ nextloop3:
 
         Else
 
+            ' Under reverse mouse the flags hold the swapped buttons: they are swapped back before
+            ' this press is added, so a press of the other button still makes both.
+            If Form1.ReverseMouse = True Then
+                Dim tempswitch As Boolean = mousedownL
+                mousedownL = mousedownR
+                mousedownR = tempswitch
+            End If
             ' Mono reports the second button of a two-button press as both buttons ("Left,
             ' Right"), so each button is read as a flag.
             If e.Button.HasFlag(Windows.Forms.MouseButtons.Right) Then

@@ -52,6 +52,37 @@ Public Class ConvertTests
     End Sub
 
     <Fact>
+    Public Sub TheoreticalPointsFillEachAxisWideGapsAtThatAxisAverageSpacing()
+        MainWindow().CheckBox1.Checked = True
+        ' Y 0 1 2 3 4 7: the gap of 3 gets two values at the average spacing of 7 / 5 gaps.
+        Dim m = Convert(String.Join(" ", From x In {1, 2, 3} From y In {0, 1, 2, 3, 4, 7} Select $"{x};{y};{x + y}"))
+        Assert.Equal("0 1 2 3 4 5.4 6.8 7", Row(m, 0))
+        ' A highest X of 0 and a flat Z convert too.
+        m = Convert(String.Join(" ", From x In {-2, -1, 0} From y In {1, 2, 3} Select $"{x};{y};5"))
+        Assert.Equal("-2 -1 0", Col(m, 0))
+        Assert.Equal("5 5 5", Row(m, 1))
+    End Sub
+
+    <Fact>
+    Public Sub AConversionWithPeriodsAfterALoadWithCommasKeepsThePeriods()
+        Dim f = MainWindow()
+        f.PeriodT_OR_CommaF = False
+        Graph().LoadInFromDGVForm1(f.DataGridView1)
+        f.PeriodT_OR_CommaF = True
+        Assert.Equal("1.5 2.5 3.5", Row(Convert("1;1;1.5 1;2;2.5 1;3;3.5 2;1;2 2;2;3 2;3;4 3;1;3 3;2;4 3;3;5"), 1))
+    End Sub
+
+    <Fact>
+    Public Sub MoveOriginShiftsTheCentreOfTheMeshByTheMoveSpinners()
+        Dim g = Graph()
+        g.CheckBox2.Checked = True
+        g.NumericUpDown4.Value = 50000
+        g.NumericUpDown3.Value = -100000
+        Convert(Grid8)
+        Assert.Equal({2.5, 1.0}, {g.cx_0, g.cy_0})
+    End Sub
+
+    <Fact>
     Public Sub DecimalsRoundTheAxesAndTextThatIsNoNumberFallsBackToTwo()
         Dim pts = "1.1;1;1 1.2;2;2 1.1;3;3 2;1;2 2;2;3 2;3;4 3;1;3 3;2;4 3;3;5"
         Assert.Equal("1 2 3", Col(Convert(pts, "0"), 0))

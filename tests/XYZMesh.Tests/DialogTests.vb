@@ -50,18 +50,30 @@ Public Class DialogTests
         Dim cmp = XYZMesh.My.MyProject.Forms.Form20
         Clipboard.SetText(Mesh)
         cmp.Button1.PerformClick()
-        Clipboard.SetText(Mesh.Replace(vbTab & "1" & vbTab & "2", vbTab & "11" & vbTab & "12"))
+        ' The second grid has an empty cell, which keeps its place among the heights.
+        Clipboard.SetText(Mesh.Replace(vbTab & "1" & vbTab & "2", vbTab & "11" & vbTab))
         cmp.Button2.PerformClick()
         Assert.Equal(4, cmp.DataGridView1.Rows.Count)
         cmp.Button3.PerformClick()
         Pump()
         Dim compared = f.CompareWindow, lowHigh = {g.lz, g.hz}
+        Assert.Equal({"11", "", "3", "4"}, CType(GetType(XYZMesh.Form14).GetField("lstz4", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(g), List(Of String)))
         cmp.Close()
         Pump()
         Assert.False(f.CompareWindow)
         Assert.Equal({1.0, 4.0}, {g.lz, g.hz})
         Assert.True(compared)
-        Assert.Equal({1.0, 12.0}, lowHigh)
+        Assert.Equal({1.0, 11.0}, lowHigh)
+
+        ' Grids whose X and Z are each one value compare too.
+        f.CompareToolStripMenuItem.PerformClick()
+        cmp = XYZMesh.My.MyProject.Forms.Form20
+        Clipboard.SetText(vbTab & "10" & vbTab & "20" & vbCrLf & "1" & vbTab & "2" & vbTab & "2" & vbCrLf)
+        cmp.Button1.PerformClick()
+        cmp.Button2.PerformClick()
+        cmp.Button3.PerformClick()
+        Assert.Equal({1.0, 1.0, 2.0, 2.0}, {g.lx, g.hx, g.lz, g.hz})
+        cmp.Close()
     End Sub
 
     <Fact>

@@ -53,6 +53,20 @@ Public Class GraphTests
     End Sub
 
     <Fact>
+    Public Sub ASurfaceDrawsItsWholeCellsAndLeavesOutACellWithACornerMissing()
+        Dim f = MainWindow()
+        Dim g = Graph()
+        Dim before = LitPixels(g)
+        TypePoints(f, From x In {1, 2, 3} From y In {1, 2, 3} Where x + y < 6 Select $"{x} {y} {x + y}")
+        f.GraphInputToolStripMenuItem.PerformClick()
+        g.SurfaceToolStripMenuItem.PerformClick()
+        Pump()
+        Assert.True(LitPixels(g) > before + 100)
+        ' Four cells of four corners, less the missing corner of the last cell.
+        Assert.Equal(15, CType(GetType(XYZMesh.Form14).GetField("lstxCUR", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(g), List(Of Double)).Count)
+    End Sub
+
+    <Fact>
     Public Sub RotationsWrapPastEitherEndEvenByADragStepOfSeveralDegrees()
         MainWindow()
         Dim g = Graph()

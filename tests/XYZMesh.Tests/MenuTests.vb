@@ -60,8 +60,8 @@ Public Class MenuTests
     Public Sub ReverseMouseOrderMakesTheLeftButtonTurnAsTheRightDoes()
         Dim f = MainWindow()
         Dim g = Graph()
-        Dim raise = Sub(name As String, x As Integer, y As Integer)
-                        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.GlControl1, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+        Dim raise = Sub(name As String, x As Integer, y As Integer, b As MouseButtons)
+                        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.GlControl1, {New MouseEventArgs(b, 1, x, y, 0)})
                     End Sub
         g.ReverseMouseOrderToolStripMenuItem.PerformClick()
         Assert.True(f.ReverseMouse)
@@ -69,12 +69,22 @@ Public Class MenuTests
         g.NumericUpDown1.Value = 270
         g.NumericUpDown2.Value = 0
         ' A left drag upwards near the left edge turns NumericUpDown2; a right drag turns NumericUpDown1.
-        raise("OnMouseDown", 5, 300)
-        raise("OnMouseMove", 5, 300 - 3 * CInt(Math.Round(g.GlControl1.Width * 0.125)))
+        raise("OnMouseDown", 5, 300, MouseButtons.Left)
+        raise("OnMouseMove", 5, 300 - 3 * CInt(Math.Round(g.GlControl1.Width * 0.125)), MouseButtons.Left)
         Pump(300)
-        raise("OnMouseUp", 5, 300)
+        raise("OnMouseUp", 5, 300, MouseButtons.Left)
         Assert.Equal(0D, g.NumericUpDown2.Value)
         Assert.NotEqual(270D, g.NumericUpDown1.Value)
+        ' Left, then right held as well: the two buttons pan and do not turn.
+        Dim turned = g.NumericUpDown1.Value
+        Dim stepPx = CInt(Math.Round(g.GlControl1.Width * 0.125))
+        raise("OnMouseDown", 5, 300, MouseButtons.Left)
+        raise("OnMouseDown", 5, 300, MouseButtons.Right)
+        raise("OnMouseMove", 5 + 3 * stepPx, 300, MouseButtons.Left)
+        Pump(300)
+        raise("OnMouseUp", 5, 300, MouseButtons.Right)
+        Assert.NotEqual(0D, g.NumericUpDown4.Value)
+        Assert.Equal(turned, g.NumericUpDown1.Value)
 
         g.ReverseMouseOrderToolStripMenuItem.PerformClick()
         Assert.False(f.ReverseMouse)
