@@ -27,9 +27,10 @@ Partial Public Class Form14
                     ' Y headers are added only on the first data row, so each column's Y goes in
                     ' once.
                     If x = 1 Then
-                        lsty.Add(Form20.CPdt1.Rows(0)(y))
+                        lsty.Add(Form20.CPdt1.Rows(0)(y).ToString)
                     End If
-                    lstz.Add(Form20.CPdt1.Rows(x)(y))
+                    ' A cell past the end of a shorter pasted row is DBNull and goes in as "".
+                    lstz.Add(Form20.CPdt1.Rows(x)(y).ToString)
                 Next
             Next
 
