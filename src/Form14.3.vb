@@ -2626,8 +2626,7 @@ Partial Public Class Form14
                     changedate1 = System.Linq.Enumerable.ToList(System.Linq.Enumerable.Distinct(SurfY))
                     changedate2 = System.Linq.Enumerable.ToList(System.Linq.Enumerable.Distinct(SurfX))
 
-                    changedate1.Sort(Function(a, b) Val(a.Replace(ds, ".")).CompareTo(Val(b.Replace(ds, "."))))
-                    changedate2.Sort(Function(a, b) Val(a.Replace(ds, ".")).CompareTo(Val(b.Replace(ds, "."))))
+                    ' MakeTheseSurfaces sorts SurfY and SurfX as numbers, and Distinct keeps that order.
                     Dim q1x As Double = NullVal
                     Dim q1y As Double = NullVal
                     Dim q1z As Double = NullVal

@@ -567,8 +567,6 @@ Partial Public Class Form14
                 ' then Y. A triangle corner with no matching input point is deleted from dtNE.
                 Dim row As DataRow = dtFind.Rows.Find(values)
 
-                Dim index As Integer = dtFind.Rows.IndexOf(row)
-
                 If row Is Nothing Then
                     Form1.dtNE.Rows(i).Delete()
                     i = i - 1

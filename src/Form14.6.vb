@@ -228,8 +228,9 @@ Partial Public Class Form14
         ' Distinct values are sorted as numbers, so "9" comes before "10".
         Dim q1 As List(Of String) = lsty.Distinct.ToList
         Dim q2 As List(Of String) = lstx.Distinct.ToList
-        q1.Sort(Function(a, b) Val(a.Replace(ds, ".")).CompareTo(Val(b.Replace(ds, "."))))
-        q2.Sort(Function(a, b) Val(a.Replace(ds, ".")).CompareTo(Val(b.Replace(ds, "."))))
+        Dim byNumber As Comparison(Of String) = Function(a, b) Val(a.Replace(ds, ".")).CompareTo(Val(b.Replace(ds, ".")))
+        q1.Sort(byNumber)
+        q2.Sort(byNumber)
         SurfX = q2
         SurfY = q1
     End Sub
