@@ -193,8 +193,8 @@ Partial Public Class Form14
                     Dim CurrValX2 As Double = GlPointsX2Work(I)
 
                     If CurrValX2 - CurrValX1 > ActualAvXDist * 1.25 Then
-                        Dim NumNewsPosi As Double = Math.Round((CurrValX2 - CurrValX1) / ActualAvXDist)
-                        For II As Double = 1 To NumNewsPosi
+                        Dim newValueCount As Double = Math.Round((CurrValX2 - CurrValX1) / ActualAvXDist)
+                        For II As Double = 1 To newValueCount
                             lstx2.Add(CurrValX1 + (ActualAvXDist * II))
                         Next
                     End If
@@ -207,8 +207,8 @@ Partial Public Class Form14
                     Dim CurrValY2 As Double = GlPointsY2Work(I)
 
                     If CurrValY2 - CurrValY1 > ActualAvYDist * 1.25 Then
-                        Dim NumNewsPosi As Double = Math.Round((CurrValY2 - CurrValY1) / ActualAvYDist)
-                        For II As Double = 1 To NumNewsPosi
+                        Dim newValueCount As Double = Math.Round((CurrValY2 - CurrValY1) / ActualAvYDist)
+                        For II As Double = 1 To newValueCount
                             lsty2.Add(CurrValY1 + (ActualAvYDist * II))
                         Next
                     End If
@@ -236,7 +236,7 @@ Partial Public Class Form14
             ' current lstx2/lsty2 were built with, and the matching pass below divides by it too.
             DevisBy = Reduction
 
-            If AuotsAdddss Then
+            If AutoReduce Then
                 ' Another pass runs while either axis still has 225 or more distinct values. After
                 ' the pass at Reduction 10 the loop condition fails, and those lists are kept.
                 If lstx2.Count >= 225 Or lsty2.Count >= 225 Then
@@ -541,15 +541,15 @@ Partial Public Class Form14
             With Me
                 Using bmp As New Bitmap(.Width, .Height)
                     .DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
-                    Dim curfiltr As String
+                    Dim fileName As String
                     Dim sf As New SaveFileDialog
                     'saves a png
                     sf.Filter = "PNG Files (*.png*)|*.png"
 
-                    curfiltr = ""
+                    fileName = ""
                     If sf.ShowDialog = DialogResult.OK Then
-                        curfiltr = sf.FileName
-                        bmp.Save(curfiltr)
+                        fileName = sf.FileName
+                        bmp.Save(fileName)
                     Else
                         Exit Sub
                     End If
@@ -581,15 +581,15 @@ Partial Public Class Form14
                     g.CopyFromScreen(X + Form1.Location.X + Form1.SplitContainer1.Location.X + Form1.SplitContainer1.Panel2.Location.X + 5, Y + Form1.Location.Y + Form1.SplitContainer1.Location.Y + Form1.SplitContainer1.Panel2.Location.Y + 15, 0, 0, bmp.Size)
                 End If
 
-                Dim curfiltr As String
+                Dim fileName As String
                 Dim sf As New SaveFileDialog
                 'saves a png
                 sf.Filter = "PNG Files (*.png*)|*.png"
 
-                curfiltr = ""
+                fileName = ""
                 If sf.ShowDialog = DialogResult.OK Then
-                    curfiltr = sf.FileName
-                    bmp.Save(curfiltr)
+                    fileName = sf.FileName
+                    bmp.Save(fileName)
                 Else
                     bmp.Dispose()
                     g.Dispose()
@@ -712,7 +712,7 @@ Partial Public Class Form14
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub CheckBox5_CheckedChanged_1(sender As System.Object, e As System.EventArgs) Handles CheckBox2.CheckedChanged
+    Private Sub CheckBox2_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox2.CheckedChanged
         GlControl1.Invalidate()
     End Sub
 
@@ -748,13 +748,13 @@ Partial Public Class Form14
     End Sub
 
     Private Sub LightingToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles LightingToolStripMenuItem.Click
-        LightingEffetsChance(0)
+        LightingEffectsChange(0)
         GlControl1.Invalidate()
         RunColorDGV()
     End Sub
 
     Private Sub ColorVariantToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ColorVariantToolStripMenuItem.Click
-        LightingEffetsChance(1)
+        LightingEffectsChange(1)
         GlControl1.Invalidate()
         RunColorDGV()
     End Sub
@@ -763,7 +763,7 @@ Partial Public Class Form14
     ''' Values 0 to 3 map to the four effect items, and the same number is stored in
     ''' Form1.ColorPreference.
     ''' </summary>
-    Public Sub LightingEffetsChance(n As Integer)
+    Public Sub LightingEffectsChange(n As Integer)
         LightingToolStripMenuItem.Checked = False
         ColorVariantToolStripMenuItem.Checked = False
         ColorVariantValuesToolStripMenuItem.Checked = False
@@ -898,13 +898,13 @@ Partial Public Class Form14
     End Sub
 
     Private Sub ColorVariantValuesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ColorVariantValuesToolStripMenuItem.Click
-        LightingEffetsChance(2)
+        LightingEffectsChange(2)
         GlControl1.Invalidate()
         RunColorDGV()
     End Sub
 
     Private Sub NoEffectsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles NoEffectsToolStripMenuItem.Click
-        LightingEffetsChance(3)
+        LightingEffectsChange(3)
         GlControl1.Invalidate()
         RunColorDGV()
     End Sub
@@ -918,18 +918,18 @@ Partial Public Class Form14
     End Sub
 
     Private Sub PointsToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles PointsToolStripMenuItem1.Click
-        DefaultInputChance(0)
+        DefaultInputChange(0)
     End Sub
 
     Private Sub LineToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles LineToolStripMenuItem1.Click
-        DefaultInputChance(1)
+        DefaultInputChange(1)
     End Sub
 
     ''' <summary>
     ''' These menu items act as radio buttons. 0 is Points and 1 is Line, stored in
     ''' DefaultInputChart.
     ''' </summary>
-    Public Sub DefaultInputChance(ByVal n As Integer)
+    Public Sub DefaultInputChange(ByVal n As Integer)
         PointsToolStripMenuItem1.Checked = False
         LineToolStripMenuItem1.Checked = False
         If n = 0 Then PointsToolStripMenuItem1.Checked = True
@@ -938,50 +938,50 @@ Partial Public Class Form14
     End Sub
 
     Private Sub PointsToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles PointsToolStripMenuItem2.Click
-        DefaultConvertChance(0)
+        DefaultConvertChange(0)
     End Sub
 
     Private Sub LineToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles LineToolStripMenuItem2.Click
-        DefaultConvertChance(1)
+        DefaultConvertChange(1)
     End Sub
 
     Private Sub MeshToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles MeshToolStripMenuItem1.Click
-        DefaultConvertChance(2)
+        DefaultConvertChange(2)
     End Sub
 
     Private Sub SurfaceToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles SurfaceToolStripMenuItem2.Click
-        DefaultConvertChance(3)
+        DefaultConvertChange(3)
     End Sub
 
     Private Sub TrianglesToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles TrianglesToolStripMenuItem1.Click
-        DefaultConvertChance(4)
+        DefaultConvertChange(4)
     End Sub
 
     Private Sub HeatSolidToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HeatSolidToolStripMenuItem.Click
-        DefaultConvertChance(5)
+        DefaultConvertChange(5)
     End Sub
 
     Private Sub HeatGridToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HeatGridToolStripMenuItem.Click
-        DefaultConvertChance(6)
+        DefaultConvertChange(6)
     End Sub
 
     Private Sub SingleXToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles SingleXToolStripMenuItem1.Click
-        DefaultConvertChance(7)
+        DefaultConvertChange(7)
     End Sub
 
     Private Sub SingleYToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles SingleYToolStripMenuItem1.Click
-        DefaultConvertChance(8)
+        DefaultConvertChange(8)
     End Sub
 
     Private Sub LayeredToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles LayeredToolStripMenuItem1.Click
-        DefaultConvertChance(9)
+        DefaultConvertChange(9)
     End Sub
 
     ''' <summary>
     ''' These menu items act as radio buttons. Values 0 to 9 are stored in DefaultConvertChart, in
-    ''' the order PreformDefaultLoadConvert maps them to the graph types.
+    ''' the order PerformDefaultLoadConvert maps them to the graph types.
     ''' </summary>
-    Public Sub DefaultConvertChance(ByVal n As Integer)
+    Public Sub DefaultConvertChange(ByVal n As Integer)
         PointsToolStripMenuItem2.Checked = False
         LineToolStripMenuItem2.Checked = False
         MeshToolStripMenuItem1.Checked = False
@@ -1029,13 +1029,13 @@ Partial Public Class Form14
     End Sub
 
     Private Sub AutoMinAndMaxToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AutoMinAndMaxToolStripMenuItem.Click
-        LightingEffetsChance(1)
+        LightingEffectsChange(1)
         GlControl1.Invalidate()
         RunColorDGV()
     End Sub
 
     Private Sub CustomMinAndMaxToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CustomMinAndMaxToolStripMenuItem.Click
-        LightingEffetsChance(2)
+        LightingEffectsChange(2)
         GlControl1.Invalidate()
         RunColorDGV()
         Form19.Show()

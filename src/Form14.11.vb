@@ -38,8 +38,8 @@ Partial Public Class Form14
     ''' current one. The three lists are assumed to have at least Form1.dt.Rows.Count entries.
     ''' </summary>
     Private Sub BackgroundWorker4_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker4.DoWork
-        Dim zvalue As Double
-        Dim yvalue As Double
+        Dim rowY As Double
+        Dim rowX As Double
         Dim i As Long = Form1.dt.Rows.Count
         Try
             For Rows As Long = 0 To i - 1
@@ -48,11 +48,11 @@ Partial Public Class Form14
                     CancelBGW14 = False
                     Exit For
                 End If
-                zvalue = lsty(i - 1 - Rows)
-                yvalue = lstx(i - 1 - Rows)
+                rowY = lsty(i - 1 - Rows)
+                rowX = lstx(i - 1 - Rows)
                 Try
                     For c As Integer = 0 To lstz.Count - 1
-                        If zvalue = lsty(c) And yvalue = lstx(c) Then
+                        If rowY = lsty(c) And rowX = lstx(c) Then
                             ' Removing at the same index from all three lists keeps x, y and z
                             ' aligned.
                             lstx.RemoveAt(c)

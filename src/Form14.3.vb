@@ -13,7 +13,7 @@ Partial Public Class Form14
         Dim refy As Double = cy_0
         Dim refz As Double = cz_0
 
-        Dim rfRESIZEo As Double = CompareDistanceSpacing_0
+        Dim compareSpacing As Double = CompareDistanceSpacing_0
 
         Dim pc As String = ComboBox2.Text
         Dim bpc As String = ComboBox3.Text
@@ -21,8 +21,8 @@ Partial Public Class Form14
         Dim pccur As String = ComboBox5.Text
         Dim zaxisforpoly As Integer = TrackBar1.Value
         Dim zaxispercent As Integer = TrackBar2.Value
-        Dim zrotatefor2 As Integer = TrackBar3.Value
-        Dim zrotatefor3 As Integer = TrackBar4.Value
+        Dim spliceColumns As Integer = TrackBar3.Value
+        Dim spliceRows As Integer = TrackBar4.Value
 
         Dim R1 As Long = NumericUpDown1.Value
         Dim R12 As Long = NumericUpDown2.Value
@@ -67,7 +67,7 @@ Partial Public Class Form14
 
         GraphVolume = 0
         GraphVolumeT2B = 0
-        completezpoitns = 0
+        completeZPoints = 0
 
         Dim gradientbottomonly As Boolean = True
         If LightingToolStripMenuItem.Checked = False Then
@@ -82,7 +82,7 @@ Partial Public Class Form14
         Dim colrvar As Integer = System.Drawing.Color.FromName(bpc).R
         Dim colgvar As Integer = System.Drawing.Color.FromName(bpc).G
         Dim colbvar As Integer = System.Drawing.Color.FromName(bpc).B
-        Dim increasetempşower As Integer = -20
+        Dim shadeStep As Integer = -20
         Dim usethiscolr As Integer = -4
 
         If DarkToolStripMenuItem.Checked = True Then
@@ -148,9 +148,9 @@ Partial Public Class Form14
         GL.Rotate(ZOOM, 0, 0, 0.1)
 
         Dim colrpoint As Integer = 255
-        Dim xWmodo As Double = 1
-        Dim yWmodo As Double = 1
-        Dim zWmodo As Double = 1
+        Dim xStretch As Double = 1
+        Dim yStretch As Double = 1
+        Dim zStretch As Double = 1
         Dim HmLx As Double
         Dim HmLy As Double
         Dim HmLz As Double
@@ -198,24 +198,24 @@ Partial Public Class Form14
             End Try
             Dim Z0 As Double
             Z0 = (hz - lz) / DistRef
-            Dim twoisthere As Boolean = False
+            Dim extentsUnset As Boolean = False
             If hx = -100000000000 Then
-                twoisthere = True
+                extentsUnset = True
             End If
             If lx = 100000000000 Then
-                twoisthere = True
+                extentsUnset = True
             End If
             If hy = -100000000000 Then
-                twoisthere = True
+                extentsUnset = True
             End If
             If ly = 100000000000 Then
-                twoisthere = True
+                extentsUnset = True
             End If
             If hz = -100000000000 Then
-                twoisthere = True
+                extentsUnset = True
             End If
             If lz = 100000000000 Then
-                twoisthere = True
+                extentsUnset = True
             End If
 
             HmLx = hx - lx
@@ -230,30 +230,30 @@ Partial Public Class Form14
             If HmLz = 0 Then
                 HmLz = 0.000001
             End If
-            Dim largestonwithbig As Double
+            Dim largestSpan As Double
 
             If HmLx >= HmLy Then
                 If HmLx >= HmLz Then
-                    largestonwithbig = HmLx
+                    largestSpan = HmLx
                 Else
-                    largestonwithbig = HmLz
+                    largestSpan = HmLz
                 End If
             Else
                 If HmLy >= HmLz Then
-                    largestonwithbig = HmLy
+                    largestSpan = HmLy
                 Else
-                    largestonwithbig = HmLz
+                    largestSpan = HmLz
                 End If
             End If
 
-            xWmodo = largestonwithbig / HmLx
-            yWmodo = largestonwithbig / HmLy
-            zWmodo = largestonwithbig / HmLz
+            xStretch = largestSpan / HmLx
+            yStretch = largestSpan / HmLy
+            zStretch = largestSpan / HmLz
 
-            Dim csWmodo As Double = System.Math.Sqrt(xWmodo * yWmodo * zWmodo)
-            Dim rounda As Double = Math.Round((csWmodo - 1) * 0.05)
+            Dim stretchRoot As Double = System.Math.Sqrt(xStretch * yStretch * zStretch)
+            Dim rounda As Double = Math.Round((stretchRoot - 1) * 0.05)
 
-            If twoisthere = False Then
+            If extentsUnset = False Then
                 Do Until rounda < 100
                     If rounda >= 100 Then
                         rounda = rounda * 0.75
@@ -269,19 +269,19 @@ Partial Public Class Form14
                 TrackBar1.Value = rounda
                 TrackBar1.Enabled = False
             End If
-            If xWmodo > 1 Then
-                xWmodo = ((xWmodo - 1) / DistRef * zaxisforpoly) + 1
+            If xStretch > 1 Then
+                xStretch = ((xStretch - 1) / DistRef * zaxisforpoly) + 1
             End If
-            If yWmodo > 1 Then
-                yWmodo = ((yWmodo - 1) / DistRef * zaxisforpoly) + 1
+            If yStretch > 1 Then
+                yStretch = ((yStretch - 1) / DistRef * zaxisforpoly) + 1
             End If
-            If zWmodo > 1 Then
-                zWmodo = ((zWmodo - 1) / DistRef * zaxisforpoly) + 1
+            If zStretch > 1 Then
+                zStretch = ((zStretch - 1) / DistRef * zaxisforpoly) + 1
             End If
 
             Dim startx As Integer = 0
             Dim starty As Integer = 0
-            Dim okok As Boolean = True
+            Dim evenRow As Boolean = True
             Dim dgv_2d As DataGridView = Form1.DataGridView2
             If Form1.ExportMESH = True Then
                 dgv_2d = Form1.DataGridView2
@@ -321,19 +321,19 @@ Partial Public Class Form14
 
             If IsConver = True Then
                 Try
-                    ColLen = zrotatefor2
-                    RowLen = zrotatefor3
+                    ColLen = spliceColumns
+                    RowLen = spliceRows
 
                     Label4.Text = "Splice X: "
                     Try
-                        Label4.Text = Label4.Text & dgv_2d.Rows(zrotatefor3 - dgvcounting).Cells(0).Value
+                        Label4.Text = Label4.Text & dgv_2d.Rows(spliceRows - dgvcounting).Cells(0).Value
                     Catch ex As Exception
 
                     End Try
                     Label5.Text = "Splice Y: "
 
                     Try
-                        Label5.Text = Label5.Text & dgv_2d.Rows(0).Cells(zrotatefor2 - 1).Value
+                        Label5.Text = Label5.Text & dgv_2d.Rows(0).Cells(spliceColumns - 1).Value
                     Catch ex As Exception
 
                     End Try
@@ -362,8 +362,8 @@ Partial Public Class Form14
                 End If
 
                 For y As Integer = startforcompy To ColLen - 1
-                    If okok = True Then
-                        okok = False
+                    If evenRow = True Then
+                        evenRow = False
                         For x As Integer = startforcompx To RowLen - dgvcounting
                             Try
                                 valuestring = dgv_2d.Rows(x).Cells(y).Value
@@ -387,7 +387,7 @@ Partial Public Class Form14
                                     GraphVolumeT2B = GraphVolumeT2B + (hz - value)
                                 End If
 
-                                completezpoitns = completezpoitns + 1
+                                completeZPoints = completeZPoints + 1
                                 ' The lists and volume sums above keep the raw Z. Only the drawn
                                 ' height is capped at the slider value.
                                 If value > ((zaxispercent - 1) / Math.Pow(10, CZ0nt)) Then
@@ -395,21 +395,21 @@ Partial Public Class Form14
                                 End If
 
                                 Try
-                                    tx = (tx2double - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                    ty = (ty2double - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                    tzpos = (value - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    tx = (tx2double - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    ty = (ty2double - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    tzpos = (value - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                     If Form1.CompareWindow = True Then
                                         If CompareOffsetY = True Then
                                             If runtimes = 0 Then
-                                                ty = ((ty2double) + (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                ty = ((ty2double) + (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             ElseIf runtimes = 1 Then
-                                                ty = ((ty2double) - (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                ty = ((ty2double) - (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             End If
                                         Else
                                             If runtimes = 0 Then
-                                                tx = ((tx2double) + (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                tx = ((tx2double) + (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             ElseIf runtimes = 1 Then
-                                                tx = ((tx2double) - (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                tx = ((tx2double) - (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             End If
                                         End If
                                     End If
@@ -467,7 +467,7 @@ Partial Public Class Form14
                                     ElseIf gradientbottomonly = True Then
                                         If tz >= (Z0 * 4) Then
                                             usethiscolr = 0
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -480,7 +480,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 3) Then
                                             usethiscolr = 1
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -493,7 +493,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 2) Then
                                             usethiscolr = 2
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -506,7 +506,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0) Then
                                             usethiscolr = 3
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -519,7 +519,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * -1) Then
                                             usethiscolr = 4
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -532,7 +532,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 2 * -1) Then
                                             usethiscolr = 5
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -545,7 +545,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 3 * -1) Then
                                             usethiscolr = 6
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -558,7 +558,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 4 * -1) Then
                                             usethiscolr = 7
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -571,7 +571,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         Else
                                             usethiscolr = 8
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -589,11 +589,11 @@ Partial Public Class Form14
                                     End If
 
                                     If GraphModeToRuntSel = "Mesh" Then
-                                        tzpos = (value + refz * 5) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        tzpos = (value + refz * 5) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                     End If
 
                                     If GraphModeToRuntSel = "Grid Heat" Then
-                                        tzpos = (0 + refz * 2.5) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        tzpos = (0 + refz * 2.5) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                     End If
 
                                     GL.Vertex3(tx, ty, tzpos)
@@ -605,7 +605,7 @@ Partial Public Class Form14
                             End Try
                         Next
                     Else
-                        okok = True
+                        evenRow = True
                         For x As Integer = startforcompx To RowLen - dgvcounting
                             Try
                                 valuestring = dgv_2d.Rows(RowLen - 1 - x).Cells(y).Value
@@ -628,27 +628,27 @@ Partial Public Class Form14
                                 Else
                                     GraphVolumeT2B = GraphVolumeT2B + (hz - value)
                                 End If
-                                completezpoitns = completezpoitns + 1
+                                completeZPoints = completeZPoints + 1
                                 If value > ((zaxispercent - 1) / Math.Pow(10, CZ0nt)) Then
                                     value = (zaxispercent - 1) / Math.Pow(10, CZ0nt)
                                 End If
 
                                 Try
-                                    tx = (tx2double - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                    ty = (ty2double - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                    tzpos = (value - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    tx = (tx2double - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    ty = (ty2double - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    tzpos = (value - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                     If Form1.CompareWindow = True Then
                                         If CompareOffsetY = True Then
                                             If runtimes = 0 Then
-                                                ty = ((ty2double) + (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                ty = ((ty2double) + (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             ElseIf runtimes = 1 Then
-                                                ty = ((ty2double) - (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                ty = ((ty2double) - (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             End If
                                         Else
                                             If runtimes = 0 Then
-                                                tx = ((tx2double) + (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                tx = ((tx2double) + (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             ElseIf runtimes = 1 Then
-                                                tx = ((tx2double) - (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                tx = ((tx2double) - (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             End If
                                         End If
                                     End If
@@ -702,7 +702,7 @@ Partial Public Class Form14
                                     ElseIf gradientbottomonly = True Then
                                         If tz >= (Z0 * 4) Then
                                             usethiscolr = 0
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -715,7 +715,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 3) Then
                                             usethiscolr = 1
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -728,7 +728,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 2) Then
                                             usethiscolr = 2
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -741,7 +741,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0) Then
                                             usethiscolr = 3
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -754,7 +754,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * -1) Then
                                             usethiscolr = 4
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -767,7 +767,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 2 * -1) Then
                                             usethiscolr = 5
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -780,7 +780,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 3 * -1) Then
                                             usethiscolr = 6
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -793,7 +793,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 4 * -1) Then
                                             usethiscolr = 7
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -806,7 +806,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         Else
                                             usethiscolr = 8
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -823,10 +823,10 @@ Partial Public Class Form14
                                         tzpos = 0
                                     End If
                                     If GraphModeToRuntSel = "Mesh" Then
-                                        tzpos = (value + refz * 5) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        tzpos = (value + refz * 5) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                     End If
                                     If GraphModeToRuntSel = "Grid Heat" Then
-                                        tzpos = (0 + refz * 2.5) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        tzpos = (0 + refz * 2.5) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                     End If
 
                                     GL.Vertex3(tx, ty, tzpos)
@@ -843,8 +843,8 @@ Partial Public Class Form14
                 Dim secondpass As Boolean = True
                 If secondpass = True Then
                     For x As Integer = startforcompx To RowLen - dgvcounting
-                        If okok = True Then
-                            okok = False
+                        If evenRow = True Then
+                            evenRow = False
                             For y As Integer = startforcompy To ColLen - 1
                                 Try
                                     valuestring = dgv_2d.Rows(x).Cells(ColLen - y).Value
@@ -867,27 +867,27 @@ Partial Public Class Form14
                                     Else
                                         GraphVolumeT2B = GraphVolumeT2B + (hz - value)
                                     End If
-                                    completezpoitns = completezpoitns + 1
+                                    completeZPoints = completeZPoints + 1
                                     If value > ((zaxispercent - 1) / Math.Pow(10, CZ0nt)) Then
                                         value = (zaxispercent - 1) / Math.Pow(10, CZ0nt)
                                     End If
 
                                     Try
-                                        tx = (tx2double - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                        ty = (ty2double - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                        tzpos = (value - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        tx = (tx2double - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        ty = (ty2double - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        tzpos = (value - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         If Form1.CompareWindow = True Then
                                             If CompareOffsetY = True Then
                                                 If runtimes = 0 Then
-                                                    ty = ((ty2double) + (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                    ty = ((ty2double) + (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                                 ElseIf runtimes = 1 Then
-                                                    ty = ((ty2double) - (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                    ty = ((ty2double) - (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                                 End If
                                             Else
                                                 If runtimes = 0 Then
-                                                    tx = ((tx2double) + (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                    tx = ((tx2double) + (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                                 ElseIf runtimes = 1 Then
-                                                    tx = ((tx2double) - (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                    tx = ((tx2double) - (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                                 End If
                                             End If
                                         End If
@@ -942,7 +942,7 @@ Partial Public Class Form14
                                         ElseIf gradientbottomonly = True Then
                                             If tz >= (Z0 * 4) Then
                                                 usethiscolr = 0
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -955,7 +955,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * 3) Then
                                                 usethiscolr = 1
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -968,7 +968,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * 2) Then
                                                 usethiscolr = 2
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -981,7 +981,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0) Then
                                                 usethiscolr = 3
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -994,7 +994,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * -1) Then
                                                 usethiscolr = 4
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1007,7 +1007,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * 2 * -1) Then
                                                 usethiscolr = 5
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1020,7 +1020,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * 3 * -1) Then
                                                 usethiscolr = 6
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1033,7 +1033,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * 4 * -1) Then
                                                 usethiscolr = 7
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1046,7 +1046,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             Else
                                                 usethiscolr = 8
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1063,10 +1063,10 @@ Partial Public Class Form14
                                             tzpos = 0
                                         End If
                                         If GraphModeToRuntSel = "Mesh" Then
-                                            tzpos = (value + refz * 5) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            tzpos = (value + refz * 5) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         End If
                                         If GraphModeToRuntSel = "Grid Heat" Then
-                                            tzpos = (0 + refz * 2.5) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            tzpos = (0 + refz * 2.5) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         End If
 
                                         GL.Vertex3(tx, ty, tzpos)
@@ -1078,7 +1078,7 @@ Partial Public Class Form14
                                 End Try
                             Next
                         Else
-                            okok = True
+                            evenRow = True
                             For y As Integer = startforcompy To ColLen - 1
                                 Try
                                     valuestring = dgv_2d.Rows(x).Cells(y).Value
@@ -1101,27 +1101,27 @@ Partial Public Class Form14
                                     Else
                                         GraphVolumeT2B = GraphVolumeT2B + (hz - value)
                                     End If
-                                    completezpoitns = completezpoitns + 1
+                                    completeZPoints = completeZPoints + 1
                                     If value > ((zaxispercent - 1) / Math.Pow(10, CZ0nt)) Then
                                         value = (zaxispercent - 1) / Math.Pow(10, CZ0nt)
                                     End If
 
                                     Try
-                                        tx = (tx2double - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                        ty = (ty2double - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                        tzpos = (value - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        tx = (tx2double - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        ty = (ty2double - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        tzpos = (value - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         If Form1.CompareWindow = True Then
                                             If CompareOffsetY = True Then
                                                 If runtimes = 0 Then
-                                                    ty = ((ty2double) + (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                    ty = ((ty2double) + (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                                 ElseIf runtimes = 1 Then
-                                                    ty = ((ty2double) - (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                    ty = ((ty2double) - (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                                 End If
                                             Else
                                                 If runtimes = 0 Then
-                                                    tx = ((tx2double) + (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                    tx = ((tx2double) + (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                                 ElseIf runtimes = 1 Then
-                                                    tx = ((tx2double) - (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                    tx = ((tx2double) - (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                                 End If
                                             End If
                                         End If
@@ -1175,7 +1175,7 @@ Partial Public Class Form14
                                         ElseIf gradientbottomonly = True Then
                                             If tz >= (Z0 * 4) Then
                                                 usethiscolr = 0
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1188,7 +1188,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * 3) Then
                                                 usethiscolr = 1
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1201,7 +1201,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * 2) Then
                                                 usethiscolr = 2
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1214,7 +1214,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0) Then
                                                 usethiscolr = 3
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1227,7 +1227,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * -1) Then
                                                 usethiscolr = 4
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1240,7 +1240,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * 2 * -1) Then
                                                 usethiscolr = 5
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1253,7 +1253,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * 3 * -1) Then
                                                 usethiscolr = 6
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1266,7 +1266,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             ElseIf tz >= (Z0 * 4 * -1) Then
                                                 usethiscolr = 7
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1279,7 +1279,7 @@ Partial Public Class Form14
                                                 GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                             Else
                                                 usethiscolr = 8
-                                                usethiscolr = usethiscolr * increasetempşower
+                                                usethiscolr = usethiscolr * shadeStep
                                                 colr = colrvar + usethiscolr
                                                 colg = colgvar + usethiscolr
                                                 colb = colbvar + usethiscolr
@@ -1296,10 +1296,10 @@ Partial Public Class Form14
                                             tzpos = 0
                                         End If
                                         If GraphModeToRuntSel = "Mesh" Then
-                                            tzpos = (value + refz * 5) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            tzpos = (value + refz * 5) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         End If
                                         If GraphModeToRuntSel = "Grid Heat" Then
-                                            tzpos = (0 + refz * 2.5) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            tzpos = (0 + refz * 2.5) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         End If
 
                                         GL.Vertex3(tx, ty, tzpos)
@@ -1379,27 +1379,27 @@ Partial Public Class Form14
                                     GraphVolumeT2B = GraphVolumeT2B + (hz - value)
                                 End If
 
-                                completezpoitns = completezpoitns + 1
+                                completeZPoints = completeZPoints + 1
                                 If value > ((zaxispercent - 1) / Math.Pow(10, CZ0nt)) Then
                                     value = (zaxispercent - 1) / Math.Pow(10, CZ0nt)
                                 End If
 
                                 Try
-                                    tx = (tx2double - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                    ty = (ty2double - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                    tzpos = (value - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    tx = (tx2double - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    ty = (ty2double - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    tzpos = (value - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                     If Form1.CompareWindow = True Then
                                         If CompareOffsetY = True Then
                                             If runtimes = 0 Then
-                                                ty = ((ty2double) + (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                ty = ((ty2double) + (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             ElseIf runtimes = 1 Then
-                                                ty = ((ty2double) - (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                ty = ((ty2double) - (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             End If
                                         Else
                                             If runtimes = 0 Then
-                                                tx = ((tx2double) + (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                tx = ((tx2double) + (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             ElseIf runtimes = 1 Then
-                                                tx = ((tx2double) - (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                tx = ((tx2double) - (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             End If
                                         End If
                                     End If
@@ -1454,7 +1454,7 @@ Partial Public Class Form14
                                     ElseIf gradientbottomonly = True Then
                                         If tz >= (Z0 * 4) Then
                                             usethiscolr = 0
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1467,7 +1467,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 3) Then
                                             usethiscolr = 1
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1480,7 +1480,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 2) Then
                                             usethiscolr = 2
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1493,7 +1493,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0) Then
                                             usethiscolr = 3
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1506,7 +1506,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * -1) Then
                                             usethiscolr = 4
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1519,7 +1519,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 2 * -1) Then
                                             usethiscolr = 5
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1532,7 +1532,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 3 * -1) Then
                                             usethiscolr = 6
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1545,7 +1545,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 4 * -1) Then
                                             usethiscolr = 7
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1558,7 +1558,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         Else
                                             usethiscolr = 8
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1577,7 +1577,7 @@ Partial Public Class Form14
                                     End If
 
                                     If GraphModeToRuntSel = "Heat" Then
-                                        tzpos = (0 - refz * 2.5) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        tzpos = (0 - refz * 2.5) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                     End If
 
                                     GL.Vertex3(tx, ty, tzpos)
@@ -1671,27 +1671,27 @@ Partial Public Class Form14
                                     GraphVolumeT2B = GraphVolumeT2B + (hz - value)
                                 End If
 
-                                completezpoitns = completezpoitns + 1
+                                completeZPoints = completeZPoints + 1
                                 If value > ((zaxispercent - 1) / Math.Pow(10, CZ0nt)) Then
                                     value = (zaxispercent - 1) / Math.Pow(10, CZ0nt)
                                 End If
 
                                 Try
-                                    tx = (tx2double - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                    ty = (ty2double - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                    tzpos = (value - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    tx = (tx2double - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    ty = (ty2double - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    tzpos = (value - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                     If Form1.CompareWindow = True Then
                                         If CompareOffsetY = True Then
                                             If runtimes = 0 Then
-                                                ty = ((ty2double) + (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                ty = ((ty2double) + (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             ElseIf runtimes = 1 Then
-                                                ty = ((ty2double) - (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                ty = ((ty2double) - (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             End If
                                         Else
                                             If runtimes = 0 Then
-                                                tx = ((tx2double) + (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                tx = ((tx2double) + (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             ElseIf runtimes = 1 Then
-                                                tx = ((tx2double) - (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                                tx = ((tx2double) - (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                             End If
                                         End If
                                     End If
@@ -1746,7 +1746,7 @@ Partial Public Class Form14
                                     ElseIf gradientbottomonly = True Then
                                         If tz >= (Z0 * 4) Then
                                             usethiscolr = 0
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1759,7 +1759,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 3) Then
                                             usethiscolr = 1
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1772,7 +1772,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 2) Then
                                             usethiscolr = 2
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1785,7 +1785,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0) Then
                                             usethiscolr = 3
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1798,7 +1798,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * -1) Then
                                             usethiscolr = 4
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1811,7 +1811,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 2 * -1) Then
                                             usethiscolr = 5
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1824,7 +1824,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 3 * -1) Then
                                             usethiscolr = 6
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1837,7 +1837,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 4 * -1) Then
                                             usethiscolr = 7
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1850,7 +1850,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         Else
                                             usethiscolr = 8
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -1908,26 +1908,26 @@ Partial Public Class Form14
                             Else
                                 GraphVolumeT2B = GraphVolumeT2B + (hz - value)
                             End If
-                            completezpoitns = completezpoitns + 1
+                            completeZPoints = completeZPoints + 1
                             If value > ((zaxispercent - 1) / Math.Pow(10, CZ0nt)) Then
                                 value = (zaxispercent - 1) / Math.Pow(10, CZ0nt)
                             End If
                             Try
-                                tx = (tx2double - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                ty = (ty2double - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                tzpos = (value - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                tx = (tx2double - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                ty = (ty2double - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                tzpos = (value - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                 If Form1.CompareWindow = True Then
                                     If CompareOffsetY = True Then
                                         If runtimes = 0 Then
-                                            ty = ((ty2double) + (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            ty = ((ty2double) + (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         ElseIf runtimes = 1 Then
-                                            ty = ((ty2double) - (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            ty = ((ty2double) - (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         End If
                                     Else
                                         If runtimes = 0 Then
-                                            tx = ((tx2double) + (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            tx = ((tx2double) + (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         ElseIf runtimes = 1 Then
-                                            tx = ((tx2double) - (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            tx = ((tx2double) - (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         End If
                                     End If
                                 End If
@@ -1981,7 +1981,7 @@ Partial Public Class Form14
                                 ElseIf gradientbottomonly = True Then
                                     If tz >= (Z0 * 4) Then
                                         usethiscolr = 0
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -1994,7 +1994,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 3) Then
                                         usethiscolr = 1
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2007,7 +2007,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 2) Then
                                         usethiscolr = 2
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2020,7 +2020,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0) Then
                                         usethiscolr = 3
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2033,7 +2033,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * -1) Then
                                         usethiscolr = 4
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2046,7 +2046,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 2 * -1) Then
                                         usethiscolr = 5
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2059,7 +2059,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 3 * -1) Then
                                         usethiscolr = 6
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2072,7 +2072,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 4 * -1) Then
                                         usethiscolr = 7
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2085,7 +2085,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     Else
                                         usethiscolr = 8
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2163,23 +2163,23 @@ Partial Public Class Form14
                                     GraphVolumeT2B = GraphVolumeT2B + (hz - tb3double)
                                 End If
 
-                                completezpoitns = completezpoitns + 1
+                                completeZPoints = completeZPoints + 1
                                 colrpoint = 255
-                                tx = (tb2double - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                ty = (tb2doubley - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                tzpos = (tb3double - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                tx = (tb2double - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                ty = (tb2doubley - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                tzpos = (tb3double - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                 If Form1.CompareWindow = True Then
                                     If CompareOffsetY = True Then
                                         If runtimes = 0 Then
-                                            ty = ((tb2doubley) + (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            ty = ((tb2doubley) + (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         ElseIf runtimes = 1 Then
-                                            ty = ((tb2doubley) - (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            ty = ((tb2doubley) - (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         End If
                                     Else
                                         If runtimes = 0 Then
-                                            tx = ((tb2double) + (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            tx = ((tb2double) + (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         ElseIf runtimes = 1 Then
-                                            tx = ((tb2double) - (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            tx = ((tb2double) - (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         End If
                                     End If
                                 End If
@@ -2233,7 +2233,7 @@ Partial Public Class Form14
                                 ElseIf gradientbottomonly = True Then
                                     If tz >= (Z0 * 4) Then
                                         usethiscolr = 0
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2246,7 +2246,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 3) Then
                                         usethiscolr = 1
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2259,7 +2259,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 2) Then
                                         usethiscolr = 2
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2272,7 +2272,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0) Then
                                         usethiscolr = 3
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2285,7 +2285,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * -1) Then
                                         usethiscolr = 4
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2298,7 +2298,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 2 * -1) Then
                                         usethiscolr = 5
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2311,7 +2311,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 3 * -1) Then
                                         usethiscolr = 6
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2324,7 +2324,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 4 * -1) Then
                                         usethiscolr = 7
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2337,7 +2337,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     Else
                                         usethiscolr = 8
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2408,23 +2408,23 @@ Partial Public Class Form14
                                     GraphVolumeT2B = GraphVolumeT2B + (hz - tb3double)
                                 End If
 
-                                completezpoitns = completezpoitns + 1
+                                completeZPoints = completeZPoints + 1
                                 colrpoint = 255
-                                tx = (tb2double - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                ty = (tb2doubley - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                tzpos = (tb3double - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                tx = (tb2double - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                ty = (tb2doubley - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                tzpos = (tb3double - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                 If Form1.CompareWindow = True Then
                                     If CompareOffsetY = True Then
                                         If runtimes = 0 Then
-                                            ty = ((tb2doubley) + (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            ty = ((tb2doubley) + (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         ElseIf runtimes = 1 Then
-                                            ty = ((tb2doubley) - (hy - ly) * (rfRESIZEo / 100) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            ty = ((tb2doubley) - (hy - ly) * (compareSpacing / 100) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         End If
                                     Else
                                         If runtimes = 0 Then
-                                            tx = ((tb2double) + (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            tx = ((tb2double) + (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         ElseIf runtimes = 1 Then
-                                            tx = ((tb2double) - (hx - lx) * (rfRESIZEo / 100) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                            tx = ((tb2double) - (hx - lx) * (compareSpacing / 100) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                         End If
                                     End If
                                 End If
@@ -2478,7 +2478,7 @@ Partial Public Class Form14
                                 ElseIf gradientbottomonly = True Then
                                     If tz >= (Z0 * 4) Then
                                         usethiscolr = 0
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2491,7 +2491,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 3) Then
                                         usethiscolr = 1
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2504,7 +2504,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 2) Then
                                         usethiscolr = 2
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2517,7 +2517,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0) Then
                                         usethiscolr = 3
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2530,7 +2530,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * -1) Then
                                         usethiscolr = 4
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2543,7 +2543,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 2 * -1) Then
                                         usethiscolr = 5
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2556,7 +2556,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 3 * -1) Then
                                         usethiscolr = 6
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2569,7 +2569,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     ElseIf tz >= (Z0 * 4 * -1) Then
                                         usethiscolr = 7
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2582,7 +2582,7 @@ Partial Public Class Form14
                                         GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                     Else
                                         usethiscolr = 8
-                                        usethiscolr = usethiscolr * increasetempşower
+                                        usethiscolr = usethiscolr * shadeStep
                                         colr = colrvar + usethiscolr
                                         colg = colgvar + usethiscolr
                                         colb = colbvar + usethiscolr
@@ -2621,10 +2621,10 @@ Partial Public Class Form14
                         MakeTheseSurfaces()
                     End If
 
-                    Dim changedate1 As List(Of String)
-                    Dim changedate2 As List(Of String)
-                    changedate1 = System.Linq.Enumerable.ToList(System.Linq.Enumerable.Distinct(SurfY))
-                    changedate2 = System.Linq.Enumerable.ToList(System.Linq.Enumerable.Distinct(SurfX))
+                    Dim distinctY As List(Of String)
+                    Dim distinctX As List(Of String)
+                    distinctY = System.Linq.Enumerable.ToList(System.Linq.Enumerable.Distinct(SurfY))
+                    distinctX = System.Linq.Enumerable.ToList(System.Linq.Enumerable.Distinct(SurfX))
 
                     ' MakeTheseSurfaces sorts SurfY and SurfX as numbers, and Distinct keeps that order.
                     Dim q1x As Double = NullVal
@@ -2647,8 +2647,8 @@ Partial Public Class Form14
                     Dim realZ2 As Double = NullVal
                     Dim realZ3 As Double = NullVal
                     Dim realZ4 As Double = NullVal
-                    For x As Double = 0 To changedate1.Count - 2
-                        For y As Double = 0 To changedate2.Count - 2
+                    For x As Double = 0 To distinctY.Count - 2
+                        For y As Double = 0 To distinctX.Count - 2
                             q1x = NullVal
                             q1y = NullVal
                             q1z = NullVal
@@ -2678,17 +2678,17 @@ Partial Public Class Form14
                             For i1 As Integer = 1 To 4
                                 findfirst = -1
                                 If i1 = 2 Then
-                                    valx = changedate2(y + 1)
-                                    valy = changedate1(x)
+                                    valx = distinctX(y + 1)
+                                    valy = distinctY(x)
                                 ElseIf i1 = 4 Then
-                                    valx = changedate2(y)
-                                    valy = changedate1(x + 1)
+                                    valx = distinctX(y)
+                                    valy = distinctY(x + 1)
                                 ElseIf i1 = 3 Then
-                                    valx = changedate2(y + 1)
-                                    valy = changedate1(x + 1)
+                                    valx = distinctX(y + 1)
+                                    valy = distinctY(x + 1)
                                 Else
-                                    valx = changedate2(y)
-                                    valy = changedate1(x)
+                                    valx = distinctX(y)
+                                    valy = distinctY(x)
                                 End If
                                 For xyz As Integer = 0 To lsty.Count - 1
                                     If lsty(xyz) = valy And lstx(xyz) = valx Then
@@ -2724,7 +2724,7 @@ Partial Public Class Form14
                                         GraphVolumeT2B = GraphVolumeT2B + (hz - tb3double)
                                     End If
 
-                                    completezpoitns = completezpoitns + 1
+                                    completeZPoints = completeZPoints + 1
                                     colrpoint = 255
 
                                     If i1 = 1 Then
@@ -2741,15 +2741,15 @@ Partial Public Class Form14
                                     Dim ty9 As Double
                                     Dim tz9 As Double
 
-                                    tx9 = (tb2double - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                    ty9 = (tb2doubley - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                                    tz9 = (tb3double - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    tx9 = (tb2double - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    ty9 = (tb2doubley - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                    tz9 = (tb3double - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                     If GraphType = "Heat" Then
                                         tz9 = 0
                                     End If
 
                                     If GraphModeToRuntSel = "Heat" Then
-                                        tz9 = (0 - refz * 2.5) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                                        tz9 = (0 - refz * 2.5) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                                     End If
 
                                     If i1 = 1 Then
@@ -2778,32 +2778,32 @@ Partial Public Class Form14
                             ' so the found heights tell which corners were found.
                             If Not realZ1 = NullVal And Not realZ2 = NullVal And Not realZ3 = NullVal And Not realZ4 = NullVal Then
                                 For i1 As Integer = 1 To 6
-                                    Dim qxdd As Double = NullVal
-                                    Dim qydd As Double = NullVal
-                                    Dim qzdd As Double = NullVal
-                                    Dim qsdd As Double = NullVal
+                                    Dim cornerX As Double = NullVal
+                                    Dim cornerY As Double = NullVal
+                                    Dim cornerZ As Double = NullVal
+                                    Dim cornerHeight As Double = NullVal
                                     If i1 = 1 Or i1 = 6 Then
-                                        qxdd = q1x
-                                        qydd = q1y
-                                        qzdd = q1z
-                                        qsdd = realZ1
+                                        cornerX = q1x
+                                        cornerY = q1y
+                                        cornerZ = q1z
+                                        cornerHeight = realZ1
                                     ElseIf i1 = 2 Then
-                                        qxdd = q2x
-                                        qydd = q2y
-                                        qzdd = q2z
-                                        qsdd = realZ2
+                                        cornerX = q2x
+                                        cornerY = q2y
+                                        cornerZ = q2z
+                                        cornerHeight = realZ2
                                     ElseIf i1 = 3 Or i1 = 4 Then
-                                        qxdd = q3x
-                                        qydd = q3y
-                                        qzdd = q3z
-                                        qsdd = realZ3
+                                        cornerX = q3x
+                                        cornerY = q3y
+                                        cornerZ = q3z
+                                        cornerHeight = realZ3
                                     ElseIf i1 = 5 Then
-                                        qxdd = q4x
-                                        qydd = q4y
-                                        qzdd = q4z
-                                        qsdd = realZ4
+                                        cornerX = q4x
+                                        cornerY = q4y
+                                        cornerZ = q4z
+                                        cornerHeight = realZ4
                                     End If
-                                    tz = qsdd
+                                    tz = cornerHeight
                                     If iscolortoggled = True Then
                                         If tz >= (Z0 * 10 + lz) Then
                                             GL.Color3(color1)
@@ -2853,7 +2853,7 @@ Partial Public Class Form14
                                     ElseIf gradientbottomonly = True Then
                                         If tz >= (Z0 * 4) Then
                                             usethiscolr = 0
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -2866,7 +2866,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 3) Then
                                             usethiscolr = 1
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -2879,7 +2879,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 2) Then
                                             usethiscolr = 2
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -2892,7 +2892,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0) Then
                                             usethiscolr = 3
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -2905,7 +2905,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * -1) Then
                                             usethiscolr = 4
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -2918,7 +2918,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 2 * -1) Then
                                             usethiscolr = 5
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -2931,7 +2931,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 3 * -1) Then
                                             usethiscolr = 6
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -2944,7 +2944,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         ElseIf tz >= (Z0 * 4 * -1) Then
                                             usethiscolr = 7
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -2957,7 +2957,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         Else
                                             usethiscolr = 8
-                                            usethiscolr = usethiscolr * increasetempşower
+                                            usethiscolr = usethiscolr * shadeStep
                                             colr = colrvar + usethiscolr
                                             colg = colgvar + usethiscolr
                                             colb = colbvar + usethiscolr
@@ -2970,7 +2970,7 @@ Partial Public Class Form14
                                             GL.Color3(System.Drawing.Color.FromArgb(colr, colg, colb))
                                         End If
                                     End If
-                                    GL.Vertex3(qxdd, qydd, qzdd)
+                                    GL.Vertex3(cornerX, cornerY, cornerZ)
                                 Next
 
                             End If
@@ -3016,9 +3016,9 @@ Partial Public Class Form14
                         Dim ty5 As Double
                         Dim tz5 As Double
 
-                        tx5 = (ltx(i) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                        ty5 = (lty(i) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                        tz5 = (ltz(i) - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                        tx5 = (ltx(i) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                        ty5 = (lty(i) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                        tz5 = (ltz(i) - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                         GL.Vertex3(tx5, ty5, tz5)
                     Catch ex As Exception
 
@@ -3096,9 +3096,9 @@ Partial Public Class Form14
                 Dim tz5 As Double
 
                 ' FirstIndexPoint and SecondIndexPoint count from 1 into the lists filled above.
-                tx5 = (lstxCUR(FirstIndexPoint - 1) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                ty5 = (lstyCUR(FirstIndexPoint - 1) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                tz5 = (lstzCUR(FirstIndexPoint - 1) - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                tx5 = (lstxCUR(FirstIndexPoint - 1) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                ty5 = (lstyCUR(FirstIndexPoint - 1) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                tz5 = (lstzCUR(FirstIndexPoint - 1) - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                 GL.Vertex3(tx5, ty5, tz5)
                 If SecondIndexPoint = Nothing Then
 
@@ -3107,9 +3107,9 @@ Partial Public Class Form14
                     Dim ty6 As Double
                     Dim tz6 As Double
 
-                    tx6 = (lstxCUR(SecondIndexPoint - 1) - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                    ty6 = (lstyCUR(SecondIndexPoint - 1) - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                    tz6 = (lstzCUR(SecondIndexPoint - 1) - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                    tx6 = (lstxCUR(SecondIndexPoint - 1) - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                    ty6 = (lstyCUR(SecondIndexPoint - 1) - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                    tz6 = (lstzCUR(SecondIndexPoint - 1) - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
                     GL.Vertex3(tx6, ty6, tz6)
                     GL.End()
                     GL.Begin(BeginMode.LineLoop)
@@ -3131,23 +3131,23 @@ Partial Public Class Form14
                 GL.Color3(Color.Olive)
             End Try
             GL.Begin(BeginMode.LineLoop)
-            GL.Vertex3((lx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((lx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((lx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((lx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((lx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((hx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((hx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((lx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((hx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((hx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((hx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((hx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((hx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((lx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((lx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((hx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
-            GL.Vertex3((hx - refx) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((lx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((lx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((lx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((lx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((lx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((hx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((hx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((lx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((hx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((hx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((hx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((hx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((hx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((lx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (lz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((lx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((hx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hy - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
+            GL.Vertex3((hx - refx) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (ly - refy) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1)), (hz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1)))
             GL.End()
 
             Dim dudogcm As Boolean = False
@@ -3174,12 +3174,12 @@ Partial Public Class Form14
                         Dim xv As Double
                         Dim yv As Double
                         Dim zv As Double
-                        xv = dtbb.Rows(zq)(0) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                        yv = dtbb.Rows(zq)(1) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                        zv = (lz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                        xv = dtbb.Rows(zq)(0) * (xWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                        yv = dtbb.Rows(zq)(1) * (yWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
-                        zv = (lz - refz) * (zWmodo * (((R2 * 0.005) ^ CZ0nt) + 1))
+                        xv = dtbb.Rows(zq)(0) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                        yv = dtbb.Rows(zq)(1) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                        zv = (lz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                        xv = dtbb.Rows(zq)(0) * (xStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                        yv = dtbb.Rows(zq)(1) * (yStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
+                        zv = (lz - refz) * (zStretch * (((R2 * 0.005) ^ CZ0nt) + 1))
 
                         GL.Vertex3(xv, yv, zv)
                     Next
@@ -3336,12 +3336,12 @@ Partial Public Class Form14
                             Dim L4 As Double = ((bxx - tx2double) ^ 2 + (byy - ty2double) ^ 2 + (bxxx - valuestringasdouble) ^ 2) ^ 0.5
 
                             Dim Hdist As Double = byy - ty2double
-                            Dim areaOftemsd As Double = (((L3 + L1) / 2) * Hdist)
-                            surfaceAreadouble = surfaceAreadouble + areaOftemsd
+                            Dim cellArea As Double = (((L3 + L1) / 2) * Hdist)
+                            surfaceAreadouble = surfaceAreadouble + cellArea
 
                             surfaceAreastring = surfaceAreastring & "X1: " & tx2double & " Y1: " & ty2double & " Z1: " & valuestringasdouble &
                                 "  |  " & "X2: " & tx & " Y2: " & ty & " Z1: " & tx2 &
-                                "  |  " & "Area: " & areaOftemsd & vbNewLine
+                                "  |  " & "Area: " & cellArea & vbNewLine
                             sumAllZdouble = sumAllZdouble + valuestringasdouble
 
                             If x = RowLen - 3 Or y = ColLen - 2 Then
@@ -3399,14 +3399,14 @@ Partial Public Class Form14
             End If
 
             Dim dblVol As Double = 0
-            ' If no point was gathered, completezpoitns is 0 and these Double divisions give NaN
+            ' If no point was gathered, completeZPoints is 0 and these Double divisions give NaN
             ' or infinity.
-            dblVol = Math.Round(((hx - lx) * (hy - ly)) * (GraphVolume / completezpoitns), 15)
+            dblVol = Math.Round(((hx - lx) * (hy - ly)) * (GraphVolume / completeZPoints), 15)
 
             Dim dblVolT2B As Double = 0
-            dblVolT2B = Math.Round(((hx - lx) * (hy - ly)) * (GraphVolumeT2B / completezpoitns), 15)
+            dblVolT2B = Math.Round(((hx - lx) * (hy - ly)) * (GraphVolumeT2B / completeZPoints), 15)
 
-            Dim averageZ As Double = GraphVolume / completezpoitns
+            Dim averageZ As Double = GraphVolume / completeZPoints
 
             Dim runslope As Boolean = False
 
@@ -3587,9 +3587,9 @@ Partial Public Class Form14
             runslope = False
             runslope2 = False
             Dim changeStringAudio As Integer = 0
-            Dim AudioStringToOutput As String = lblforother
+            Dim reportText As String = lblforother
             Try
-                AudioStringToOutput = AudioStringToOutput & vbNewLine & "--------------------------------------------" & vbNewLine & "Slope for MESH" & vbNewLine & "--------------------------------------------" & vbNewLine
+                reportText = reportText & vbNewLine & "--------------------------------------------" & vbNewLine & "Slope for MESH" & vbNewLine & "--------------------------------------------" & vbNewLine
 
                 Dim slopedouble As New List(Of Double)
                 slopedouble.Clear()
@@ -3740,14 +3740,14 @@ Partial Public Class Form14
                 LowestPointZ = NullVal
 
                 If Form1.BobMarlies = True Then
-                    AudioStringToOutput = AudioStringToOutput & "Average X Slope: PLEASE PURCHASE TO UNLOCK" & vbNewLine & "Average Y Slope: PLEASE PURCHASE TO UNLOCK" & vbNewLine &
+                    reportText = reportText & "Average X Slope: PLEASE PURCHASE TO UNLOCK" & vbNewLine & "Average Y Slope: PLEASE PURCHASE TO UNLOCK" & vbNewLine &
                     vbNewLine & "Highest X Slope: PLEASE PURCHASE TO UNLOCK" & vbNewLine & "Lowest X Slope: PLEASE PURCHASE TO UNLOCK" &
                     vbNewLine & vbNewLine & "Highest Y Slope: PLEASE PURCHASE TO UNLOCK" & vbNewLine & "Lowest Y Slope: PLEASE PURCHASE TO UNLOCK" & vbNewLine & vbNewLine &
                     "Highest to Lowest Point Slope: PLEASE PURCHASE TO UNLOCK" &
                     vbNewLine & "Highest to Lowest Point Slope X: PLEASE PURCHASE TO UNLOCK" &
                     vbNewLine & "Highest to Lowest Point Slope Y: PLEASE PURCHASE TO UNLOCK" & vbNewLine
                 Else
-                    AudioStringToOutput = AudioStringToOutput & "Average X Slope: " & Avg & vbNewLine & "Average Y Slope: " & Avg2 &
+                    reportText = reportText & "Average X Slope: " & Avg & vbNewLine & "Average Y Slope: " & Avg2 &
                     vbNewLine & vbNewLine & "Highest X Slope: " & SlopeMaxX & vbNewLine & "Lowest X Slope: " & LowestSlopeX &
                     vbNewLine & vbNewLine & "Highest Y Slope: " & SlopeMaxY & vbNewLine & "Lowest Y Slope: " & LowestSlopeY & vbNewLine & vbNewLine &
                     "Highest to Lowest Point Slope: " & highestToLowestSlope &
@@ -3758,10 +3758,10 @@ Partial Public Class Form14
             Catch ex As Exception
 
             End Try
-            AudioStringToOutput = AudioStringToOutput & vbNewLine & "--------------------------------------------" & vbNewLine &
+            reportText = reportText & vbNewLine & "--------------------------------------------" & vbNewLine &
                 "--------------------------------------------" & vbNewLine & vbNewLine
-            AudioStringToOutput = AudioStringToOutput & sumAllXYZstring & sumAllZstring & surfaceAreastring
-            Form21.LoadInText(AudioStringToOutput, lblforother)
+            reportText = reportText & sumAllXYZstring & sumAllZstring & surfaceAreastring
+            Form21.LoadInText(reportText, lblforother)
             If DistanceString <> "" Then
                 Form21.BringToFront()
             End If

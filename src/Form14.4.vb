@@ -245,11 +245,11 @@ Partial Public Class Form14
 
             set_Col3 = color15_0
             Dim set_Col4 As Color = color16_0
-            Dim carold_1 As Color = color17_0
-            Dim carold_2 As Color = Color18_0
-            Dim carold_3 As Color = color19_0
-            Dim carold_4 As Color = color20_0
-            Dim carold_5 As Color = color21_0
+            Dim set_Col5 As Color = color17_0
+            Dim set_Col6 As Color = Color18_0
+            Dim set_Col7 As Color = color19_0
+            Dim set_Col8 As Color = color20_0
+            Dim set_Col9 As Color = color21_0
 
             ' Band step for the even mode. For example, hz = 120, lz = 20 and DistRef = 10 give a
             ' step of 10: heights of 120 and up get set_Col1_0, heights from 110 get set_Col1_1,
@@ -350,23 +350,23 @@ Partial Public Class Form14
                                 Next
                             ElseIf zcell >= CustVal6 Then
                                 For iii = 0 To 2
-                                    DGV.Rows(v).Cells(iii).Style.BackColor = carold_1
+                                    DGV.Rows(v).Cells(iii).Style.BackColor = set_Col5
                                 Next
                             ElseIf zcell >= CustVal7 Then
                                 For iii = 0 To 2
-                                    DGV.Rows(v).Cells(iii).Style.BackColor = carold_2
+                                    DGV.Rows(v).Cells(iii).Style.BackColor = set_Col6
                                 Next
                             ElseIf zcell >= CustVal8 Then
                                 For iii = 0 To 2
-                                    DGV.Rows(v).Cells(iii).Style.BackColor = carold_3
+                                    DGV.Rows(v).Cells(iii).Style.BackColor = set_Col7
                                 Next
                             ElseIf zcell >= CustVal9 Then
                                 For iii = 0 To 2
-                                    DGV.Rows(v).Cells(iii).Style.BackColor = carold_4
+                                    DGV.Rows(v).Cells(iii).Style.BackColor = set_Col8
                                 Next
                             ElseIf zcell >= CustVal10 Then
                                 For iii = 0 To 2
-                                    DGV.Rows(v).Cells(iii).Style.BackColor = carold_5
+                                    DGV.Rows(v).Cells(iii).Style.BackColor = set_Col9
                                 Next
                             End If
                         Else
@@ -443,19 +443,19 @@ Partial Public Class Form14
                                 DGV.Rows(v).Cells(u).Style.BackColor = set_Col4
                             ElseIf zcell >= CustVal6 Then
 
-                                DGV.Rows(v).Cells(u).Style.BackColor = carold_1
+                                DGV.Rows(v).Cells(u).Style.BackColor = set_Col5
                             ElseIf zcell >= CustVal7 Then
 
-                                DGV.Rows(v).Cells(u).Style.BackColor = carold_2
+                                DGV.Rows(v).Cells(u).Style.BackColor = set_Col6
                             ElseIf zcell >= CustVal8 Then
 
-                                DGV.Rows(v).Cells(u).Style.BackColor = carold_3
+                                DGV.Rows(v).Cells(u).Style.BackColor = set_Col7
                             ElseIf zcell >= CustVal9 Then
 
-                                DGV.Rows(v).Cells(u).Style.BackColor = carold_4
+                                DGV.Rows(v).Cells(u).Style.BackColor = set_Col8
                             ElseIf zcell >= CustVal10 Then
 
-                                DGV.Rows(v).Cells(u).Style.BackColor = carold_5
+                                DGV.Rows(v).Cells(u).Style.BackColor = set_Col9
 
                             End If
 
@@ -523,19 +523,19 @@ Partial Public Class Form14
                                 DGV.Rows(v).Cells(u).Style.BackColor = set_Col4
                             ElseIf zcell >= CustVal6 Then
 
-                                DGV.Rows(v).Cells(u).Style.BackColor = carold_1
+                                DGV.Rows(v).Cells(u).Style.BackColor = set_Col5
                             ElseIf zcell >= CustVal7 Then
 
-                                DGV.Rows(v).Cells(u).Style.BackColor = carold_2
+                                DGV.Rows(v).Cells(u).Style.BackColor = set_Col6
                             ElseIf zcell >= CustVal8 Then
 
-                                DGV.Rows(v).Cells(u).Style.BackColor = carold_3
+                                DGV.Rows(v).Cells(u).Style.BackColor = set_Col7
                             ElseIf zcell >= CustVal9 Then
 
-                                DGV.Rows(v).Cells(u).Style.BackColor = carold_4
+                                DGV.Rows(v).Cells(u).Style.BackColor = set_Col8
                             ElseIf zcell >= CustVal10 Then
 
-                                DGV.Rows(v).Cells(u).Style.BackColor = carold_5
+                                DGV.Rows(v).Cells(u).Style.BackColor = set_Col9
 
                             End If
 

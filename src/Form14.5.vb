@@ -9,7 +9,7 @@ Partial Public Class Form14
 
     <Obsolete()> Public Sub ConvertToMeshWithGPU()   'IMPORTANT. THIS IS A USED SUB FOR GPU
 
-        PreformDefaultLoadConvert()
+        PerformDefaultLoadConvert()
 
 
         ' The culture is reset to en-US on every run before it is switched to de-DE for comma
@@ -385,7 +385,7 @@ Partial Public Class Form14
 
     <Obsolete()> Public Sub ConvertToMeshWithGPU_NONEXCEL()  'OBSOLETE
 
-        PreformDefaultLoadConvert()
+        PerformDefaultLoadConvert()
 
         '===Ensures decimal comma is not changed to decimal period depending on locale=======
         Application.CurrentCulture = New CultureInfo("EN-US", True)
@@ -600,7 +600,7 @@ Partial Public Class Form14
         Form15.Close()
     End Sub
 
-    Public Sub PreformDefaultLoadConvert()
+    Public Sub PerformDefaultLoadConvert()
 
         ' Values 0 to 9 select a chart menu item. Any other value leaves the current chart type
         ' unchanged.
@@ -630,7 +630,7 @@ Partial Public Class Form14
 
     Public Sub LoadMeshIntoFromOpen()
 
-        PreformDefaultLoadConvert()
+        PerformDefaultLoadConvert()
 
         'make sure the lists are clear before we start importing data.
         lstx.Clear()

@@ -10,7 +10,7 @@ Partial Public Class Form14
     ''' values shifted, so both surfaces can be seen side by side in one view.
     ''' </summary>
     Public Sub LoadMeshIntoFromOpenCOMPARE()
-        PreformDefaultLoadConvert()
+        PerformDefaultLoadConvert()
         Dim cy_1Offset, cx_0Offset, cz_0Offset, CenterAdjustY, cx_0Center, cz_0Center As Double
 
         Try 'to line it all up better

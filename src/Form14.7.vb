@@ -59,8 +59,8 @@ Partial Public Class Form14
         End Try
     End Sub
     Public Sub GatherHighAndLow2()
-        Dim lowimum As Integer
-        Dim highinum As Integer
+        Dim scaledLow As Integer
+        Dim scaledHigh As Integer
         resetHL2()
         If ds = "," Then
             Application.CurrentCulture = New CultureInfo("de-DE", True)
@@ -90,9 +90,9 @@ Partial Public Class Form14
         Dim I4 As Integer = 0
 TryAgainFor4:
         ' This uses the same multiplier search as GatherHighAndLow, run on lx/hx, ly/hy and lz/hz.
-        lowimum = lx * (lhvx * 10)
-        highinum = hx * (lhvx * 10)
-        If highinum - lowimum < 10 Or highinum = 0 Then
+        scaledLow = lx * (lhvx * 10)
+        scaledHigh = hx * (lhvx * 10)
+        If scaledHigh - scaledLow < 10 Or scaledHigh = 0 Then
             lhvx = lhvx + 1
             I4 = 0
             If lhvx >= 1000 Then I4 = 4
@@ -103,9 +103,9 @@ TryAgainFor4:
         If I4 < 4 Then GoTo TryAgainFor4
         Dim I5 As Integer = 0
 TryAgainFor5:
-        lowimum = ly * (lhvy * 10)
-        highinum = hy * (lhvy * 10)
-        If highinum - lowimum < 10 Or highinum = 0 Then
+        scaledLow = ly * (lhvy * 10)
+        scaledHigh = hy * (lhvy * 10)
+        If scaledHigh - scaledLow < 10 Or scaledHigh = 0 Then
             lhvy = lhvy + 1
             I5 = 0
             If lhvy >= 1000 Then I5 = 4
@@ -119,9 +119,9 @@ TryAgainFor5:
         ' then keeps the multiplier it had, as GatherHighAndLow's does.
         Try
 TryAgainFor6:
-            lowimum = lz * (10 ^ lhvz)
-            highinum = hz * (10 ^ lhvz)
-            If highinum - lowimum < 5 Or highinum = 0 Then
+            scaledLow = lz * (10 ^ lhvz)
+            scaledHigh = hz * (10 ^ lhvz)
+            If scaledHigh - scaledLow < 5 Or scaledHigh = 0 Then
                 lhvz = lhvz + 1
                 i6 = 0
             Else
@@ -134,8 +134,8 @@ TryAgainFor6:
 
     End Sub
     Public Sub GatherHighAndLow()
-        Dim lowimum As Integer
-        Dim highinum As Integer
+        Dim scaledLow As Integer
+        Dim scaledHigh As Integer
         Dim I As Integer = 0
         resetHL()
         ' Values are parsed from text with the current culture, so the culture must follow the
@@ -222,9 +222,9 @@ TryAgainFor6:
                 ' Raises the X multiplier until the scaled whole-number span is at least 10.
                 ' Example: lx = 0.1, hx = 0.5 gives spans of 4, then 8, then 12, so lhvx stops at
                 ' 3 with a range of 3..15.
-                lowimum = lx * (lhvx * 10)
-                highinum = hx * (lhvx * 10)
-                If highinum - lowimum < 10 Then
+                scaledLow = lx * (lhvx * 10)
+                scaledHigh = hx * (lhvx * 10)
+                If scaledHigh - scaledLow < 10 Then
                     lhvx = lhvx + 1
                     I4 = 0
                     If I >= 1000 Then
@@ -237,15 +237,15 @@ TryAgainFor6:
 
             End Try
         Next
-        updateTrack(4, lowimum, highinum)
+        updateTrack(4, scaledLow, scaledHigh)
 
         I = 0
         For I5 = 0 To 3
             Try
                 I = I + 1
-                lowimum = ly * (lhvy * 10)
-                highinum = hy * (lhvy * 10)
-                If highinum - lowimum < 10 Then
+                scaledLow = ly * (lhvy * 10)
+                scaledHigh = hy * (lhvy * 10)
+                If scaledHigh - scaledLow < 10 Then
                     lhvy = lhvy + 1
                     I5 = 0
                     If I >= 1000 Then
@@ -258,9 +258,9 @@ TryAgainFor6:
 
             End Try
         Next
-        updateTrack(3, lowimum, highinum)
+        updateTrack(3, scaledLow, scaledHigh)
         Dim icz, alz As Double
-        ' A zero bound is nudged off zero so that a higher power of ten can make highinum nonzero
+        ' A zero bound is nudged off zero so that a higher power of ten can make scaledHigh nonzero
         ' and satisfy the exit test.
         If lz = 0 Then lz = 0.000001
         If hz = 0 Then hz = 0.000001
@@ -271,9 +271,9 @@ TryAgainFor6:
                 ' Z is scaled by powers of ten, not by a multiple of 10, and needs a span of only
                 ' 5. Example: lz = 0.01, hz = 0.03 rounds to 0..0 and then 1..3 before lhvz = 3
                 ' gives 10..30.
-                lowimum = lz * (10 ^ lhvz)
-                highinum = hz * (10 ^ lhvz)
-                If highinum - lowimum < 5 Or highinum = 0 Then
+                scaledLow = lz * (10 ^ lhvz)
+                scaledHigh = hz * (10 ^ lhvz)
+                If scaledHigh - scaledLow < 5 Or scaledHigh = 0 Then
                     lhvz = lhvz + 1
                     I6 = 0
                     If I >= 1000 Then
@@ -288,7 +288,7 @@ TryAgainFor6:
         End Try
         alz = hz - lz
         CZr = lhvz
-        updateTrack(2, lowimum, highinum)
+        updateTrack(2, scaledLow, scaledHigh)
         Dim cx_00, Cy_00, cz_00 As Double
         cx_00 = cx_0
         Cy_00 = cy_0
@@ -338,7 +338,7 @@ TryAgainFor6:
 
     Public Sub SetTheScale()
 
-        Dim lowimum, highinum As Integer
+        Dim scaledLow, scaledHigh As Integer
 
         GatherHighAndLow()
         lhvx = 1
@@ -347,9 +347,9 @@ TryAgainFor6:
         Try
             Dim I4 As Integer = 0
             Do
-                lowimum = lx * (lhvx * 10)
-                highinum = hx * (lhvx * 10)
-                If highinum - lowimum < 10 Then
+                scaledLow = lx * (lhvx * 10)
+                scaledHigh = hx * (lhvx * 10)
+                If scaledHigh - scaledLow < 10 Then
                     lhvx = lhvx + 1
                     I4 = 0
                     If lhvx >= 1000 Then I4 = 4
@@ -363,15 +363,15 @@ TryAgainFor6:
         End Try
         ' The slider gets one step of margin on each side of the scaled range, and its value
         ' starts at the top.
-        TrackBar4.Minimum = lowimum - 1
-        TrackBar4.Maximum = highinum + 1
+        TrackBar4.Minimum = scaledLow - 1
+        TrackBar4.Maximum = scaledHigh + 1
         TrackBar4.Value = TrackBar4.Maximum
         Try
             Dim I5 As Integer = 0
             Do
-                lowimum = ly * (lhvy * 10)
-                highinum = hy * (lhvy * 10)
-                If highinum - lowimum < 10 Then
+                scaledLow = ly * (lhvy * 10)
+                scaledHigh = hy * (lhvy * 10)
+                If scaledHigh - scaledLow < 10 Then
                     lhvy = lhvy + 1
                     I5 = 0
                     If lhvy >= 1000 Then I5 = 4
@@ -383,16 +383,16 @@ TryAgainFor6:
         Catch ex As Exception
 
         End Try
-        TrackBar3.Minimum = lowimum - 1
-        TrackBar3.Maximum = highinum + 1
+        TrackBar3.Minimum = scaledLow - 1
+        TrackBar3.Maximum = scaledHigh + 1
         TrackBar3.Value = TrackBar3.Maximum
 
         Try
             Dim i6 As Integer = 0
             Do
-                lowimum = lz * (10 ^ lhvz)
-                highinum = hz * (10 ^ lhvz)
-                If highinum - lowimum < 5 Or highinum = 0 Then
+                scaledLow = lz * (10 ^ lhvz)
+                scaledHigh = hz * (10 ^ lhvz)
+                If scaledHigh - scaledLow < 5 Or scaledHigh = 0 Then
                     lhvz = lhvz + 1
                     i6 = 0
                 Else
@@ -421,9 +421,9 @@ TryAgainFor6:
                     Dim alz As Double
                     Dim i6 As Integer = 0
                     Do
-                        lowimum = lz * (10 ^ lhvz)
-                        highinum = hz * (10 ^ lhvz)
-                        If highinum - lowimum < 5 Or highinum = 0 Then
+                        scaledLow = lz * (10 ^ lhvz)
+                        scaledHigh = hz * (10 ^ lhvz)
+                        If scaledHigh - scaledLow < 5 Or scaledHigh = 0 Then
                             lhvz = lhvz + 1
                             i6 = 0
                         Else
@@ -439,8 +439,8 @@ TryAgainFor6:
                     Try
                         ' If the scaled Z range cannot be applied, the slider falls back to
                         ' 0..lhvz+1. Example: 100 rows and 20 columns give 0..61.
-                        TrackBar2.Minimum = lowimum - 1
-                        TrackBar2.Maximum = highinum + 1
+                        TrackBar2.Minimum = scaledLow - 1
+                        TrackBar2.Maximum = scaledHigh + 1
 
                         TrackBar2.Value = TrackBar2.Maximum
 
@@ -464,15 +464,15 @@ TryAgainFor6:
     Public Sub SetTheScaleCompare()
         ' Requires lx, hx, ly, hy, lz and hz to be set already, since this sub does not gather
         ' them.
-        Dim lowimum, highinum As Integer
+        Dim scaledLow, scaledHigh As Integer
         lhvx = 1
         lhvy = 1
         lhvz = 1
         Dim I4 As Integer = 0
         Do
-            lowimum = lx * (lhvx * 10)
-            highinum = hx * (lhvx * 10)
-            If highinum - lowimum < 10 Then
+            scaledLow = lx * (lhvx * 10)
+            scaledHigh = hx * (lhvx * 10)
+            If scaledHigh - scaledLow < 10 Then
                 lhvx = lhvx + 1
                 I4 = 0
                 If lhvx >= 1000 Then I4 = 4
@@ -481,14 +481,14 @@ TryAgainFor6:
             End If
             I4 += 1
         Loop While I4 < 4
-        TrackBar4.Minimum = lowimum - 1
-        TrackBar4.Maximum = highinum + 1
+        TrackBar4.Minimum = scaledLow - 1
+        TrackBar4.Maximum = scaledHigh + 1
         TrackBar4.Value = TrackBar4.Maximum
         Dim i5 As Integer = 0
         Do
-            lowimum = ly * (lhvy * 10)
-            highinum = hy * (lhvy * 10)
-            If highinum - lowimum < 10 Then
+            scaledLow = ly * (lhvy * 10)
+            scaledHigh = hy * (lhvy * 10)
+            If scaledHigh - scaledLow < 10 Then
                 lhvy = lhvy + 1
                 i5 = 0
                 If lhvy >= 1000 Then i5 = 4
@@ -497,16 +497,16 @@ TryAgainFor6:
             End If
             i5 += 1
         Loop While i5 < 4
-        TrackBar3.Minimum = lowimum - 1
-        TrackBar3.Maximum = highinum + 1
+        TrackBar3.Minimum = scaledLow - 1
+        TrackBar3.Maximum = scaledHigh + 1
         TrackBar3.Value = TrackBar3.Maximum
 
         Dim I6 As Integer = 0
         Try
 TryAgainFor6:
-            lowimum = lz * (10 ^ lhvz)
-            highinum = hz * (10 ^ lhvz)
-            If highinum - lowimum < 5 Or highinum = 0 Then
+            scaledLow = lz * (10 ^ lhvz)
+            scaledHigh = hz * (10 ^ lhvz)
+            If scaledHigh - scaledLow < 5 Or scaledHigh = 0 Then
                 lhvz = lhvz + 1
                 I6 = 0
             Else
@@ -546,9 +546,9 @@ TryAgainFor6:
                     Dim alz As Double
                     Dim ii6 As Integer = 0
 TryAgainForii6:
-                    lowimum = lz * (10 ^ lhvz)
-                    highinum = hz * (10 ^ lhvz)
-                    If highinum - lowimum < 5 Or highinum = 0 Then
+                    scaledLow = lz * (10 ^ lhvz)
+                    scaledHigh = hz * (10 ^ lhvz)
+                    If scaledHigh - scaledLow < 5 Or scaledHigh = 0 Then
                         lhvz = lhvz + 1
                         ii6 = 0
                     Else
@@ -560,8 +560,8 @@ TryAgainForii6:
                     alz = hz - lz
                     CZr = lhvz
                     Try
-                        TrackBar2.Minimum = lowimum - 1
-                        TrackBar2.Maximum = highinum + 1
+                        TrackBar2.Minimum = scaledLow - 1
+                        TrackBar2.Maximum = scaledHigh + 1
 
                         TrackBar2.Value = TrackBar2.Maximum
                     Catch exxx As Exception

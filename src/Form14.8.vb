@@ -203,7 +203,7 @@ Partial Public Class Form14
     ''' Steps from StartVal towards EndVal. Start 10, End 4, HowMany 3, i 1 gives 8, and Start 2,
     ''' End 8 gives 4. HowManyBetween 0 gives Infinity or NaN rather than an exception.
     ''' </summary>
-    Private Function RangeCalcuator(ByVal StartVal As Double, ByVal EndVal As Double, ByVal HowManyBetween As Integer, ByVal WhichOneIsCurrentlyCalculating As Integer)
+    Private Function RangeCalculator(ByVal StartVal As Double, ByVal EndVal As Double, ByVal HowManyBetween As Integer, ByVal WhichOneIsCurrentlyCalculating As Integer)
         Dim lngResult As Double = 0
 
         If StartVal > EndVal Then
@@ -305,49 +305,48 @@ Partial Public Class Form14
             dt.Rows(0)(y + 1) = lstnewy.Item(y)
         Next
 
-        Dim ekran As String = ""
+        Dim tableText As String = ""
         For i = 0 To dt.Rows.Count - 1
             For col = 0 To dt.Columns.Count - 1
-                ekran = ekran & dt.Rows(i)(col)
-                If col = dt.Columns.Count - 1 Then ekran = ekran & vbNewLine
+                tableText = tableText & dt.Rows(i)(col)
+                If col = dt.Columns.Count - 1 Then tableText = tableText & vbNewLine
             Next
 
         Next
-        MsgBox(ekran)
+        MsgBox(tableText)
 
         MsgBox(dtm.Rows.Count & " - " & dt.Rows.Count & " - " & dt.Columns.Count)
 
         For i = 0 To dtm.Rows.Count - 1
-            Dim xs As Integer = 0
-            Dim ys As Integer = 0
+            Dim yColumn As Integer = 0
+            Dim xRow As Integer = 0
             For y = 1 To dt.Columns.Count - 1
-                ' Column index xs matches the point's Y and row index ys matches its X. Two points
-                ' with the same X and Y leave only the later Z.
+                ' Two points with the same X and Y leave only the later Z.
                 If CDbl(dt.Rows(0)(y)) = CDbl(dtm.Rows(i)(1)) Then
-                    xs = y
+                    yColumn = y
                     Exit For
                 End If
             Next
 
             For x = 1 To dt.Rows.Count - 1
                 If CDbl(dt.Rows(x)(0)) = CDbl(dtm.Rows(i)(0)) Then
-                    ys = x
+                    xRow = x
                     Exit For
                 End If
             Next
-            dt.Rows(ys)(xs) = dtm.Rows(i)(2)
+            dt.Rows(xRow)(yColumn) = dtm.Rows(i)(2)
 
         Next
 
-        ekran = ""
+        tableText = ""
         For i = 0 To dt.Rows.Count - 1
             For col = 0 To dt.Columns.Count - 1
-                ekran = ekran & dt.Rows(i)(col)
-                If col = dt.Columns.Count - 1 Then ekran = ekran & vbNewLine
+                tableText = tableText & dt.Rows(i)(col)
+                If col = dt.Columns.Count - 1 Then tableText = tableText & vbNewLine
             Next
 
         Next
-        MsgBox(ekran)
+        MsgBox(tableText)
 
         MsgBox("Line Count: XYZ - " & lstx.Count & ", " & lsty.Count & ", " & lstz.Count)
         ' The lists are rebuilt row by row with one entry per grid cell. For example, 3 unique X

@@ -12,7 +12,7 @@ Partial Public Class Form14
         Dim pickzorg As Double = cz_0
         GraphVolume = 0
         GraphVolumeT2B = 0
-        completezpoitns = 0
+        completeZPoints = 0
         Dim addlight As Boolean = True
         If LightingToolStripMenuItem.Checked = False Then addlight = False
 
@@ -260,7 +260,7 @@ Partial Public Class Form14
             GraphVolume = GraphVolume + (zref - lz)
             GraphVolumeT2B = GraphVolumeT2B + (hz - zref)
 
-            completezpoitns = completezpoitns + 1
+            completeZPoints = completeZPoints + 1
 
             Dim ytop As Integer = 1
             Dim xtop As Integer = 1
@@ -340,27 +340,27 @@ nextloop3:
 
         Dim picpixel As String
         picpixel = bmp.GetPixel(0, 0).R.ToString
-        Dim newseccolorthreer As Integer = CInt(bmp.GetPixel(0, 0).R.ToString)
-        Dim newseccolorthree1er As Integer = CInt(bmp.GetPixel(0, 0).G.ToString)
-        Dim newseccolorthree2er As Integer = CInt(bmp.GetPixel(0, 0).B.ToString)
+        Dim pixelR As Integer = CInt(bmp.GetPixel(0, 0).R.ToString)
+        Dim pixelG As Integer = CInt(bmp.GetPixel(0, 0).G.ToString)
+        Dim pixelB As Integer = CInt(bmp.GetPixel(0, 0).B.ToString)
 
-        Dim newcolor2r As Color = Color.FromArgb(255, newseccolorthreer, newseccolorthree1er, newseccolorthree2er)
+        Dim pickedColor As Color = Color.FromArgb(255, pixelR, pixelG, pixelB)
         graphics.Dispose()
         bmp.Dispose()
 
-        Dim colorstring2r As String = newcolor2r.R & newcolor2r.G & newcolor2r.B
-        Dim bvaluer As Double = newcolor2r.R * 256 * 256
-        Dim gvaluer As Double = newcolor2r.G * 256
-        Dim rvaluer As Double = newcolor2r.B
+        Dim colorstring2r As String = pickedColor.R & pickedColor.G & pickedColor.B
+        Dim redPart As Double = pickedColor.R * 256 * 256
+        Dim greenPart As Double = pickedColor.G * 256
+        Dim bluePart As Double = pickedColor.B
 
         ' Index = R*65536 + G*256 + B, and index - 1 is used as the list position. Example: pixel
         ' (0, 1, 2) gives 258, which reads lstxCUR(257).
-        Dim indexofpoint As Long = bvaluer + rvaluer + gvaluer
+        Dim indexofpoint As Long = redPart + bluePart + greenPart
         indexofpoint = CLng(indexofpoint)
         Try
             ' A black pixel means the click hit background. Nothing is recorded, and
             ' FirstIndexPoint keeps its old value.
-            If newseccolorthreer = 0 And newseccolorthree1er = 0 And newseccolorthree2er = 0 Then
+            If pixelR = 0 And pixelG = 0 And pixelB = 0 Then
             Else
                 If pickingsecond = False Then
                     FirstXS = lstxCUR(indexofpoint - 1)

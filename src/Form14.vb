@@ -106,7 +106,7 @@ Partial Public Class Form14
 
 #Region "Declare"
     Public DevisBy As Integer
-    Public AuotsAdddss As Boolean
+    Public AutoReduce As Boolean
     Dim DistanceString As String
     Dim NullVal As Double
     Dim ds As String = "."
@@ -234,7 +234,7 @@ Partial Public Class Form14
     Public DefaultConvertChart As Integer
     Dim GraphVolume As Double
     Dim GraphVolumeT2B As Double
-    Dim completezpoitns As Long
+    Dim completeZPoints As Long
     Dim testlength As Long
     Public AutoZoomScale As Boolean
     ''' <summary>
