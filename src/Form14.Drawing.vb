@@ -3586,7 +3586,6 @@ Partial Public Class Form14
             SecondChange2 = ""
             runslope = False
             runslope2 = False
-            Dim changeStringAudio As Integer = 0
             Dim reportText As String = lblforother
             Try
                 reportText = reportText & vbNewLine & "--------------------------------------------" & vbNewLine & "Slope for MESH" & vbNewLine & "--------------------------------------------" & vbNewLine

@@ -6,16 +6,12 @@ Partial Public Class Form14
     ''' values, rescales them if needed, then fills lstz2 with one Z text per grid cell.
     ''' </summary>
     Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-        Dim DuplicateX As New List(Of String)
-        Dim DuplicateY As New List(Of String)
-        Dim DuplicateZ As New List(Of String)
         ' The options are read from the window the user sees, passed in by RunWorkerAsync.
         Dim Form1 As Form1 = e.Argument
         String1ToSend = "Sorting Data..."
         String2ToSend = "Preparing data for processing. Stage 1 of 2."
         Dim NewX As Double
         Dim NewY As Double
-        Dim NewZ As Double
         Dim Found As Boolean = False
         WayToFreakinBig = False
         WayToFreakinSmall = False
@@ -327,7 +323,7 @@ Partial Public Class Form14
 
                                 ' A Z equal to NullVal, compared as text or as a number, is stored
                                 ' as "", the same as a cell with no reading.
-                                If lstz(zz) = CStr(NullVal) Or CDbl(lstz(zz)) = CDbl(CStr(NullVal)) Then
+                                If lstz(zz) = CStr(NullVal) Or CDbl(lstz(zz)) = NullVal Then
                                     zv = ""
                                 Else
                                     zv = Math.Round(CDbl(lstz(zz)), RndVal)
@@ -356,7 +352,7 @@ Partial Public Class Form14
 
                             If System.Globalization.CultureInfo.CurrentCulture.Name = "de-DE" Then
 
-                                If lstz(zz) = CStr(NullVal) Or CDbl(lstz(zz)) = CDbl(CStr(NullVal)) Then
+                                If lstz(zz) = CStr(NullVal) Or CDbl(lstz(zz)) = NullVal Then
                                     zv = ""
                                 Else
                                     zv = Math.Round(CDbl(lstz(zz)), RndVal)

@@ -200,8 +200,6 @@ Partial Public Class Form14
     End Sub
     Private Sub Form14_SizeChanged(sender As Object, e As EventArgs)
 
-
-        Dim te As Boolean
     End Sub
 
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged

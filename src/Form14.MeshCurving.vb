@@ -6,9 +6,6 @@ Partial Public Class Form14
     Inherits System.Windows.Forms.Form
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Dim TmpCntNum As Long = 10
-        Dim NewTMP As String = ""
-        Dim LastTMP As String = ""
         Dim NeedsCurving As Boolean = False
         ' The options are read from the window the user sees, passed in by RunWorkerAsync.
         Dim Form1 As Form1 = e.Argument
@@ -204,14 +201,10 @@ Partial Public Class Form14
     ''' End 8 gives 4. HowManyBetween 0 gives Infinity or NaN rather than an exception.
     ''' </summary>
     Private Function RangeCalculator(ByVal StartVal As Double, ByVal EndVal As Double, ByVal HowManyBetween As Integer, ByVal WhichOneIsCurrentlyCalculating As Integer)
-        Dim lngResult As Double = 0
-
         If StartVal > EndVal Then
-            lngResult = StartVal - (((StartVal - EndVal) / HowManyBetween) * WhichOneIsCurrentlyCalculating)
-            Return lngResult
+            Return StartVal - (((StartVal - EndVal) / HowManyBetween) * WhichOneIsCurrentlyCalculating)
         Else
-            lngResult = (((EndVal - StartVal) / HowManyBetween) * WhichOneIsCurrentlyCalculating) + StartVal
-            Return lngResult
+            Return (((EndVal - StartVal) / HowManyBetween) * WhichOneIsCurrentlyCalculating) + StartVal
         End If
     End Function
 
@@ -222,11 +215,8 @@ Partial Public Class Form14
     End Sub
 
     Public Function CenterPoint(ByVal H As Double, ByVal L As Double)
-        Dim lngResult As Double = 0
         ' This is the midpoint only when H >= L. H 10, L 4 gives 7, but H 4, L 10 gives 13.
-        lngResult = ((Math.Abs(H - L)) / 2) + L
-
-        Return lngResult
+        Return ((Math.Abs(H - L)) / 2) + L
     End Function
 
 

@@ -208,7 +208,6 @@ Partial Public Class Form14
 
             End If
 
-            Dim strz As String = ""
 
 
 
@@ -271,12 +270,9 @@ Partial Public Class Form14
                 If lstzCUR(i2) = "" Then GoTo nextloop2
 
                 Try
-                    strz = CDbl(lstzCUR(i2))
-                    zref = CType(strz, Double)
-                    strz = CDbl(lstxCUR(i2))
-                    xref = CType(strz, Double)
-                    strz = CDbl(lstyCUR(i2))
-                    yref = CType(strz, Double)
+                    zref = CDbl(lstzCUR(i2))
+                    xref = lstxCUR(i2)
+                    yref = lstyCUR(i2)
 
                     ' Points above the Z splice are drawn flattened at that height. Example:
                     ' TrackBar2 = 501 and CZr = 2 caps Z at 5.00.
@@ -338,17 +334,14 @@ nextloop3:
         ' mousey arguments are not used for this.
         graphics.CopyFromScreen(System.Windows.Forms.Cursor.Position, Point.Empty, bmp.Size)
 
-        Dim picpixel As String
-        picpixel = bmp.GetPixel(0, 0).R.ToString
-        Dim pixelR As Integer = CInt(bmp.GetPixel(0, 0).R.ToString)
-        Dim pixelG As Integer = CInt(bmp.GetPixel(0, 0).G.ToString)
-        Dim pixelB As Integer = CInt(bmp.GetPixel(0, 0).B.ToString)
+        Dim pixelR As Integer = bmp.GetPixel(0, 0).R
+        Dim pixelG As Integer = bmp.GetPixel(0, 0).G
+        Dim pixelB As Integer = bmp.GetPixel(0, 0).B
 
         Dim pickedColor As Color = Color.FromArgb(255, pixelR, pixelG, pixelB)
         graphics.Dispose()
         bmp.Dispose()
 
-        Dim colorstring2r As String = pickedColor.R & pickedColor.G & pickedColor.B
         Dim redPart As Double = pickedColor.R * 256 * 256
         Dim greenPart As Double = pickedColor.G * 256
         Dim bluePart As Double = pickedColor.B
@@ -356,7 +349,6 @@ nextloop3:
         ' Index = R*65536 + G*256 + B, and index - 1 is used as the list position. Example: pixel
         ' (0, 1, 2) gives 258, which reads lstxCUR(257).
         Dim indexofpoint As Long = redPart + bluePart + greenPart
-        indexofpoint = CLng(indexofpoint)
         Try
             ' A black pixel means the click hit background. Nothing is recorded, and
             ' FirstIndexPoint keeps its old value.

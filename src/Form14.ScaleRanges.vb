@@ -259,7 +259,7 @@ TryAgainFor6:
             End Try
         Next
         updateTrack(3, scaledLow, scaledHigh)
-        Dim icz, alz As Double
+        Dim alz As Double
         ' A zero bound is nudged off zero so that a higher power of ten can make scaledHigh nonzero
         ' and satisfy the exit test.
         If lz = 0 Then lz = 0.000001
