@@ -2124,9 +2124,9 @@ Partial Public Class Form14
                         Dim pvaluestring As String = ""
                         Try
                             If Form1.ConvertNONExcel = True Then
-                                pvaluestring = Form1.dtCOPY.Rows(CLng(i))(2)
+                                pvaluestring = Form1.dtCOPY.Rows(i)(2)
                             Else
-                                pvaluestring = lstz(CLng(i))
+                                pvaluestring = lstz(i)
                             End If
 
                             If pvaluestring = "" Or pvaluestring = CStr(NullVal) Then
@@ -2136,13 +2136,13 @@ Partial Public Class Form14
                                 Dim tb2doubley As Double
                                 Dim tb3double As Double
                                 If Form1.ConvertNONExcel = True Then
-                                    tb2double = Form1.dtCOPY.Rows(CLng(i))(0)
-                                    tb2doubley = Form1.dtCOPY.Rows(CLng(i))(1)
-                                    tb3double = Form1.dtCOPY.Rows(CLng(i))(2)
+                                    tb2double = Form1.dtCOPY.Rows(i)(0)
+                                    tb2doubley = Form1.dtCOPY.Rows(i)(1)
+                                    tb3double = Form1.dtCOPY.Rows(i)(2)
                                 Else
-                                    tb2double = lstx(CLng(i))
-                                    tb2doubley = lsty(CLng(i))
-                                    tb3double = lstz(CLng(i))
+                                    tb2double = lstx(i)
+                                    tb2doubley = lsty(i)
+                                    tb3double = lstz(i)
                                 End If
                                 lstxCUR.Add(tb2double)
                                 lstyCUR.Add(tb2doubley)
@@ -2369,9 +2369,9 @@ Partial Public Class Form14
                         Dim pvaluestring As String = ""
                         Try
                             If Form1.ConvertNONExcel = True Then
-                                pvaluestring = Form1.dtCOPY.Rows(CLng(i))(2)
+                                pvaluestring = Form1.dtCOPY.Rows(i)(2)
                             Else
-                                pvaluestring = lstz(CLng(i))
+                                pvaluestring = lstz(i)
                             End If
 
                             If pvaluestring = "" Or pvaluestring = CStr(NullVal) Then
@@ -2381,13 +2381,13 @@ Partial Public Class Form14
                                 Dim tb2doubley As Double
                                 Dim tb3double As Double
                                 If Form1.ConvertNONExcel = True Then
-                                    tb2double = Form1.dtCOPY.Rows(CLng(i))(0)
-                                    tb2doubley = Form1.dtCOPY.Rows(CLng(i))(1)
-                                    tb3double = Form1.dtCOPY.Rows(CLng(i))(2)
+                                    tb2double = Form1.dtCOPY.Rows(i)(0)
+                                    tb2doubley = Form1.dtCOPY.Rows(i)(1)
+                                    tb3double = Form1.dtCOPY.Rows(i)(2)
                                 Else
-                                    tb2double = lstx(CLng(i))
-                                    tb2doubley = lsty(CLng(i))
-                                    tb3double = lstz(CLng(i))
+                                    tb2double = lstx(i)
+                                    tb2doubley = lsty(i)
+                                    tb3double = lstz(i)
                                 End If
                                 lstxCUR.Add(tb2double)
                                 lstyCUR.Add(tb2doubley)
@@ -2701,9 +2701,9 @@ Partial Public Class Form14
                                     Dim tb2doubley As Double
                                     Dim tb3double As Double
 
-                                    tb2double = lstx(CLng(findfirst))
-                                    tb2doubley = lsty(CLng(findfirst))
-                                    tb3double = lstz(CLng(findfirst))
+                                    tb2double = lstx(findfirst)
+                                    tb2doubley = lsty(findfirst)
+                                    tb3double = lstz(findfirst)
 
                                     lstxCUR.Add(tb2double)
                                     lstyCUR.Add(tb2doubley)
