@@ -338,13 +338,12 @@ nextloop3:
         Dim pixelG As Integer = bmp.GetPixel(0, 0).G
         Dim pixelB As Integer = bmp.GetPixel(0, 0).B
 
-        Dim pickedColor As Color = Color.FromArgb(255, pixelR, pixelG, pixelB)
         graphics.Dispose()
         bmp.Dispose()
 
-        Dim redPart As Double = pickedColor.R * 256 * 256
-        Dim greenPart As Double = pickedColor.G * 256
-        Dim bluePart As Double = pickedColor.B
+        Dim redPart As Double = pixelR * 256 * 256
+        Dim greenPart As Double = pixelG * 256
+        Dim bluePart As Double = pixelB
 
         ' Index = R*65536 + G*256 + B, and index - 1 is used as the list position. Example: pixel
         ' (0, 1, 2) gives 258, which reads lstxCUR(257).
